@@ -190,42 +190,42 @@ Partial Public Class Form1
     Modifica()
   End Sub
 
-  Private Sub lv2_DoubleClick(ByVal sender As System.Object, ByVal e As System.EventArgs)
+  Private Sub lv2_DoubleClick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles lv2.DoubleClick
     If lv1pos < 17 Then
       Exit Sub
     End If
     Modifica()
   End Sub
 
-  Private Sub lv3_DoubleClick(ByVal sender As System.Object, ByVal e As System.EventArgs)
+  Private Sub lv3_DoubleClick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles lv3.DoubleClick
     If lv1pos < 17 Then
       Exit Sub
     End If
     Modifica()
   End Sub
 
-  Private Sub lv4_DoubleClick(ByVal sender As System.Object, ByVal e As System.EventArgs)
+  Private Sub lv4_DoubleClick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles lv4.DoubleClick
     If lv1pos < 17 Then
       Exit Sub
     End If
     Modifica()
   End Sub
 
-  Private Sub lv5_DoubleClick(ByVal sender As System.Object, ByVal e As System.EventArgs)
+  Private Sub lv5_DoubleClick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles lv5.DoubleClick
     If lv1pos < 17 Then
       Exit Sub
     End If
     Modifica()
   End Sub
 
-  Private Sub lv6_DoubleClick(ByVal sender As System.Object, ByVal e As System.EventArgs)
+  Private Sub lv6_DoubleClick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles lv6.DoubleClick
     If lv1pos < 17 Then
       Exit Sub
     End If
     Modifica()
   End Sub
 
-  Private Sub lv7_DoubleClick(ByVal sender As System.Object, ByVal e As System.EventArgs)
+  Private Sub lv7_DoubleClick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles lv7.DoubleClick
     If lv1pos < 17 Then
       Exit Sub
     End If
@@ -233,21 +233,21 @@ Partial Public Class Form1
     Modifica()
   End Sub
 
-  Private Sub lv8_DoubleClick(ByVal sender As System.Object, ByVal e As System.EventArgs)
+  Private Sub lv8_DoubleClick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles lv8.DoubleClick
     If lv1pos < 17 Then
       Exit Sub
     End If
     Modifica()
   End Sub
 
-  Private Sub lv9_DoubleClick(ByVal sender As System.Object, ByVal e As System.EventArgs)
+  Private Sub lv9_DoubleClick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles lv9.DoubleClick
     If lv1pos < 17 Then
       Exit Sub
     End If
     Modifica()
   End Sub
 
-  Private Sub lv10_DoubleClick(ByVal sender As Object, ByVal e As System.EventArgs)
+  Private Sub lv10_DoubleClick(ByVal sender As Object, ByVal e As System.EventArgs) Handles lv10.DoubleClick
     Modifica()
   End Sub
 
@@ -267,7 +267,7 @@ Partial Public Class Form1
     End If
   End Sub
 
-  Private Sub lv2_ItemCheck(ByVal sender As Object, ByVal e As System.Windows.Forms.ItemCheckEventArgs)
+  Private Sub lv2_ItemCheck(ByVal sender As Object, ByVal e As System.Windows.Forms.ItemCheckEventArgs) Handles lv2.ItemCheck
     If lv1pos > 17 Then
       Exit Sub
     End If
@@ -283,7 +283,7 @@ Partial Public Class Form1
     End If
   End Sub
 
-  Private Sub lv3_ItemCheck(ByVal sender As Object, ByVal e As System.Windows.Forms.ItemCheckEventArgs)
+  Private Sub lv3_ItemCheck(ByVal sender As Object, ByVal e As System.Windows.Forms.ItemCheckEventArgs) Handles lv3.ItemCheck
     If lv1pos > 17 Then
       Exit Sub
     End If
@@ -299,7 +299,7 @@ Partial Public Class Form1
     End If
   End Sub
 
-  Private Sub lv4_ItemCheck(ByVal sender As Object, ByVal e As System.Windows.Forms.ItemCheckEventArgs)
+  Private Sub lv4_ItemCheck(ByVal sender As Object, ByVal e As System.Windows.Forms.ItemCheckEventArgs) Handles lv4.ItemCheck
     If lv1pos > 17 Then
       Exit Sub
     End If
@@ -315,7 +315,7 @@ Partial Public Class Form1
     End If
   End Sub
 
-  Private Sub lv5_ItemCheck(ByVal sender As Object, ByVal e As System.Windows.Forms.ItemCheckEventArgs)
+  Private Sub lv5_ItemCheck(ByVal sender As Object, ByVal e As System.Windows.Forms.ItemCheckEventArgs) Handles lv5.ItemCheck
     If lv1pos > 17 Then
       Exit Sub
     End If
@@ -331,7 +331,7 @@ Partial Public Class Form1
     End If
   End Sub
 
-  Private Sub lv6_ItemCheck(ByVal sender As Object, ByVal e As System.Windows.Forms.ItemCheckEventArgs)
+  Private Sub lv6_ItemCheck(ByVal sender As Object, ByVal e As System.Windows.Forms.ItemCheckEventArgs) Handles lv6.ItemCheck
     If lv1pos > 17 Then
       Exit Sub
     End If
@@ -347,7 +347,7 @@ Partial Public Class Form1
     End If
   End Sub
 
-  Private Sub lv7_ItemCheck(ByVal sender As Object, ByVal e As System.Windows.Forms.ItemCheckEventArgs)
+  Private Sub lv7_ItemCheck(ByVal sender As Object, ByVal e As System.Windows.Forms.ItemCheckEventArgs) Handles lv7.ItemCheck
     If lv1pos > 17 Then
       Exit Sub
     End If

@@ -8,7 +8,7 @@ Partial Public Class Form1
     ''' Only a click within the first 17 pixels of the row (the checkbox area, as tracked by the
     ''' MouseMove handlers) writes to the database. Clicks further right are ignored.
     ''' </summary>
-    Private Sub lv8_ItemCheck(ByVal sender As Object, ByVal e As System.Windows.Forms.ItemCheckEventArgs)
+    Private Sub lv8_ItemCheck(ByVal sender As Object, ByVal e As System.Windows.Forms.ItemCheckEventArgs) Handles lv8.ItemCheck
         If lv1pos > 17 Then Exit Sub
         ' Check changes made while updating is set are not written back.
         If updating Then Exit Sub
@@ -30,7 +30,7 @@ Partial Public Class Form1
     ''' <summary>
     ''' Same rule as lv8, applied to the attivo column of the memo list.
     ''' </summary>
-    Private Sub lv9_ItemCheck(ByVal sender As Object, ByVal e As System.Windows.Forms.ItemCheckEventArgs)
+    Private Sub lv9_ItemCheck(ByVal sender As Object, ByVal e As System.Windows.Forms.ItemCheckEventArgs) Handles lv9.ItemCheck
         If lv1pos > 17 Then Exit Sub
         If updating Then Exit Sub
         Dim id As Int16
@@ -52,35 +52,35 @@ Partial Public Class Form1
         lv1pos = e.X
     End Sub
 
-    Private Sub lv2_MouseMove(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs)
+    Private Sub lv2_MouseMove(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles lv2.MouseMove
         lv1pos = e.X
     End Sub
 
-    Private Sub lv3_MouseMove(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs)
+    Private Sub lv3_MouseMove(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles lv3.MouseMove
         lv1pos = e.X
     End Sub
 
-    Private Sub lv4_MouseMove(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs)
+    Private Sub lv4_MouseMove(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles lv4.MouseMove
         lv1pos = e.X
     End Sub
 
-    Private Sub lv5_MouseMove(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs)
+    Private Sub lv5_MouseMove(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles lv5.MouseMove
         lv1pos = e.X
     End Sub
 
-    Private Sub lv6_MouseMove(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs)
+    Private Sub lv6_MouseMove(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles lv6.MouseMove
         lv1pos = e.X
     End Sub
 
-    Private Sub lv7_MouseMove(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs)
+    Private Sub lv7_MouseMove(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles lv7.MouseMove
         lv1pos = e.X
     End Sub
 
-    Private Sub lv8_MouseMove(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs)
+    Private Sub lv8_MouseMove(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles lv8.MouseMove
         lv1pos = e.X
     End Sub
 
-    Private Sub lv9_MouseMove(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs)
+    Private Sub lv9_MouseMove(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles lv9.MouseMove
         lv1pos = e.X
     End Sub
 
@@ -414,7 +414,7 @@ error_:
         End Select
     End Sub
 
-    Private Sub PrintDocument1_PrintPage(ByVal sender As Object, ByVal ev As System.Drawing.Printing.PrintPageEventArgs)
+    Private Sub PrintDocument1_PrintPage(ByVal sender As Object, ByVal ev As System.Drawing.Printing.PrintPageEventArgs) Handles PrintDocument1.PrintPage
         Margineleft = 30
         righe = 0
         pag = pag + 1
@@ -497,12 +497,12 @@ error_:
         ev.Graphics.DrawLine(p1, Margineleft, Marginetop + vpos + 16, Margineleft + tpos, Marginetop + vpos + 16)
     End Sub
 
-    Private Sub Timer5_Tick(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub Timer5_Tick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Timer5.Tick
         'controllo presenza terminale server
         If IsRunning("rdpclip") Then osexit = True : Application.Exit()
     End Sub
 
-    Private Sub Timer6_Tick(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub Timer6_Tick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Timer6.Tick
         'controllo multiutenza
         If ReadKey("HKCU\Software\FenriVel\Scadenziario\popup", "") <> "" Then DeleteKey("HKCU\Software\FenriVel\Scadenziario\popup") : mostra()
     End Sub

@@ -1,0 +1,10 @@
+CREATE TABLE conto (id INTEGER PRIMARY KEY AUTOINCREMENT, data1 DATETIME, descrizione TEXT, entrata DOUBLE, uscita DOUBLE, attivo BIT, colore TEXT);
+CREATE TABLE conto2 (id INTEGER PRIMARY KEY AUTOINCREMENT, data1 DATETIME, descrizione TEXT, entrata DOUBLE, uscita DOUBLE, attivo BIT, colore TEXT);
+CREATE TABLE conto3 (id INTEGER PRIMARY KEY AUTOINCREMENT, data1 DATETIME, descrizione TEXT, entrata DOUBLE, uscita DOUBLE, attivo BIT, colore TEXT);
+CREATE TABLE conto4 (id INTEGER PRIMARY KEY AUTOINCREMENT, data1 DATETIME, descrizione TEXT, entrata DOUBLE, uscita DOUBLE, attivo BIT, colore TEXT);
+CREATE TABLE conto5 (id INTEGER PRIMARY KEY AUTOINCREMENT, data1 DATETIME, descrizione TEXT, entrata DOUBLE, uscita DOUBLE, attivo BIT, colore TEXT);
+CREATE TABLE cassa (id INTEGER PRIMARY KEY AUTOINCREMENT, data1 DATETIME, descrizione TEXT, entrata DOUBLE, uscita DOUBLE, attivo BIT, colore TEXT);
+CREATE TABLE ordiniclienti (id INTEGER PRIMARY KEY AUTOINCREMENT, data DATETIME, ragionesociale TEXT, descbreve TEXT, testo TEXT, importo DOUBLE, evaso BIT);
+CREATE TABLE ordinifornitori (id INTEGER PRIMARY KEY AUTOINCREMENT, data DATETIME, ragionesociale TEXT, descbreve TEXT, testo TEXT, importo DOUBLE, evaso BIT);
+CREATE TABLE memo (id INTEGER PRIMARY KEY AUTOINCREMENT, data DATETIME, testo TEXT, avviso INTEGER, attivo BIT);
+CREATE TABLE rubrica (id INTEGER PRIMARY KEY AUTOINCREMENT, nome TEXT, indirizzo TEXT, tel TEXT, fax TEXT, email TEXT, sito TEXT, piva TEXT, nota TEXT, clifor TEXT);

@@ -17,7 +17,7 @@ Module Globale
 
     Public regCode As String = ""
     Public appReg As String = ""
-    Public apppath As String = AppDomain.CurrentDomain.BaseDirectory
+    Public apppath As String = AppDomain.CurrentDomain.BaseDirectory.TrimEnd("/"c, "\"c) & IO.Path.DirectorySeparatorChar
     Public Registered As Boolean = False
     Public osexit As Boolean = False
 

@@ -84,9 +84,9 @@ Namespace ADODB
             If r.IsDBNull(i) Then Return DBNull.Value
             Select Case UCase(r.GetDataTypeName(i))
                 Case "DATETIME"
-                    Return Date.FromOADate(Convert.ToDouble(r.GetValue(i)))
+                    Return Date.FromOADate(r.GetDouble(i))
                 Case "BIT"
-                    Return Convert.ToInt64(r.GetValue(i)) <> 0
+                    Return Convert.ToBoolean(r.GetValue(i))
             End Select
             Return r.GetValue(i)
         End Function

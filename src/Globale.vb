@@ -30,7 +30,7 @@ Module Globale
 
     Public Sub Main()
         ' secondo avvio: fa ricomparire la finestra del programma gia' aperto
-        If Process.GetProcessesByName(Process.GetCurrentProcess.ProcessName).Length > 1 Then
+        If AltraIstanza() Then
             CreateKey("HKCU\Software\FenriVel\Scadenziario\popup", "1")
             Exit Sub
         End If
@@ -44,6 +44,25 @@ Module Globale
         appReg = ReadKey("HKCU\Software\FenriVel\Scadenziario\reg-to", "")
         Application.Run(New Form1)
     End Sub
+
+    ' un altro processo del programma: con lo stesso nome o, sotto Mono (processi "mono-sgen"),
+    ' con lo stesso eseguibile caricato
+    Private Function AltraIstanza() As Boolean
+        Dim questo As Process = Process.GetCurrentProcess
+        Dim exe As String = Path.GetFileName(Application.ExecutablePath)
+        For Each p As Process In Process.GetProcesses()
+            Try
+                If p.Id = questo.Id Then Continue For
+                If p.ProcessName = questo.ProcessName Then Return True
+                If Not p.ProcessName.StartsWith("mono") Then Continue For
+                For Each m As ProcessModule In p.Modules
+                    If m.ModuleName = exe Then Return True
+                Next
+            Catch
+            End Try
+        Next
+        Return False
+    End Function
 
     Public Function EseguiSql(ByVal query As String, ByVal ParamArray valori() As Object) As Object
         ' query vuota: esegue la sql globale; ^ sta per l'apice

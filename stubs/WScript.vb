@@ -24,30 +24,42 @@ Namespace WScript
             Return radice.OpenSubKey(sotto)
         End Function
 
+        ' Il registro di Mono tiene in memoria le chiavi aperte: lasciata la chiave, la lettura successiva
+        ' torna al disco e vede quel che un altro processo ha scritto, come nel registro di Windows.
+        Private Shared Sub Lascia(ByVal k As RegistryKey)
+            Dim gestore As Type = GetType(Registry).Assembly.GetType("Microsoft.Win32.KeyHandler")
+            If gestore IsNot Nothing Then gestore.GetMethod("Drop", New Type() {GetType(RegistryKey)}).Invoke(Nothing, New Object() {k})
+            k.Close()
+        End Sub
+
         Public Function RegRead(ByVal Name As String) As Object
             Dim nome As String = ""
             Dim k As RegistryKey = Chiave(Name, False, nome)
-            Dim v As Object = If(k Is Nothing, Nothing, k.GetValue(nome))
+            If k Is Nothing Then Throw New ArgumentException("Chiave non trovata: " & Name)
+            Dim v As Object = k.GetValue(nome)
+            Lascia(k)
             If v Is Nothing Then Throw New ArgumentException("Chiave non trovata: " & Name)
             Return v
         End Function
 
         Public Sub RegWrite(ByVal Name As String, ByVal Value As Object, Optional ByVal Type As String = "REG_SZ")
             Dim nome As String = ""
-            Using k As RegistryKey = Chiave(Name, True, nome)
-                If UCase(Type) = "REG_DWORD" Then
-                    k.SetValue(nome, CInt(Value), RegistryValueKind.DWord)
-                Else
-                    k.SetValue(nome, CStr(Value), RegistryValueKind.String)
-                End If
-            End Using
+            Dim k As RegistryKey = Chiave(Name, True, nome)
+            If UCase(Type) = "REG_DWORD" Then
+                k.SetValue(nome, CInt(Value), RegistryValueKind.DWord)
+            Else
+                k.SetValue(nome, CStr(Value), RegistryValueKind.String)
+            End If
+            k.Flush()
+            Lascia(k)
         End Sub
 
         Public Sub RegDelete(ByVal Name As String)
             Dim nome As String = ""
-            Using k As RegistryKey = Chiave(Name, True, nome)
-                k.DeleteValue(nome)
-            End Using
+            Dim k As RegistryKey = Chiave(Name, True, nome)
+            k.DeleteValue(nome)
+            k.Flush()
+            Lascia(k)
         End Sub
 
     End Class

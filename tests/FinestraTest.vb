@@ -1,6 +1,7 @@
 Imports Scadenziario
 
 <Collection("Programma")>
+<TestCaseOrderer("Scadenziario.Tests.Alfabetico", "Scadenziario.Tests")>
 Public Class FinestraTest
 
     Private Shared Function Giorno(ByVal d As Date) As Double
@@ -51,6 +52,216 @@ Public Class FinestraTest
                    End Sub)
         End If
         Assert.DoesNotContain(r, Function(x) x.Contains("fuori mese"))
+    End Sub
+
+    ' Timer1 ricarica la lista quando refr e' impostato
+    Private Shared Sub Attendi(ByVal lv As ListView, ByVal prova As Func(Of List(Of String), Boolean))
+        Scatta(Form.Timer1)
+        Dim r = Righe(lv)
+        Assert.True(prova(r), String.Join(";", r))
+    End Sub
+
+    <Fact>
+    Public Sub MesiMostrati()
+        Dim lv = Scheda("t1")
+        Dim inizio = New Date(Now.Year, Now.Month, 1)
+        Movimento("conto", inizio.AddMonths(-1), "scorso", 1, 0)
+        Movimento("conto", inizio, "questo", 1, 0)
+        Movimento("conto", inizio.AddMonths(1), "prossimo", 1, 0)
+        Dim f = Form
+        Dim descrizioni = Function() String.Join(",", Righe(lv).Where(Function(r) Not r.StartsWith("Saldo")).Select(Function(r) Trim(r.Split("|"c)(1))))
+        Aggiorna()
+        Assert.Equal("questo", descrizioni())
+        ' mese singolo: la freccia indietro sposta il mese
+        Esegui(Sub() f.Button3.PerformClick())
+        Condizione(Function() descrizioni() = "scorso")
+        ' da - a: dal mese scorso a questo
+        Esegui(Sub() f.RadioButton2.Checked = True)
+        Condizione(Function() descrizioni() = "scorso,questo")
+        Esegui(Sub() f.Button6.PerformClick())
+        Condizione(Function() descrizioni() = "scorso,questo,prossimo")
+        Esegui(Sub() f.Button5.PerformClick())
+        Esegui(Sub() f.Button1.PerformClick())
+        Condizione(Function() descrizioni() = "questo")
+        Assert.Equal(Esegui(Function() f.TextBox2.Text), Esegui(Function() f.TextBox4.Text))
+        ' da - in poi
+        Esegui(Sub() f.RadioButton3.Checked = True)
+        Condizione(Function() descrizioni() = "questo,prossimo")
+        Esegui(Sub() f.RadioButton1.Checked = True)
+        Condizione(Function() descrizioni() = "questo")
+    End Sub
+
+    <Fact>
+    Public Sub RicercaEAzzeramento()
+        Dim lv = Scheda("t1")
+        Dim f = Form
+        Dim cerca = Sub(testo As String)
+                        Esegui(Sub()
+                                   f.ToolStripTextBox2.Text = testo
+                                   Chiama(f.ToolStripTextBox2.TextBox, "OnKeyDown", New KeyEventArgs(Keys.Enter))
+                               End Sub)
+                    End Sub
+        Movimento("conto", Now, "affitto", 0, 500)
+        Movimento("conto", Now, "spesa", 0, 50)
+        Aggiorna()
+        cerca("FIT")
+        Attendi(lv, Function(r) r.Where(Function(x) Not x.StartsWith("Saldo")).Count() = 1 And r.Any(Function(x) x.Contains("affitto")))
+        Esegui(Sub() f.ToolStripButton8.PerformClick())
+        Attendi(lv, Function(r) r.Any(Function(x) x.Contains("spesa")))
+        Assert.Equal("", Esegui(Function() f.ToolStripTextBox2.Text))
+    End Sub
+
+    <Fact>
+    Public Sub CaselleAttivoEdEvaso()
+        Dim lv = Scheda("t1")
+        Movimento("conto", Now, "uno", 100, 0)
+        Movimento("conto", Now, "due", 0, 30)
+        Aggiorna()
+        Dim saldo = Function() Righe(lv).Last(Function(r) Not r.StartsWith("Saldo")).Split("|"c)(4)
+        Assert.Equal("70,00", saldo())
+        Esegui(Sub() lv.Items.Cast(Of ListViewItem).First(Function(i) i.SubItems(1).Text = "uno ").Checked = False)
+        Condizione(Function() saldo() = "-30,00")
+        Assert.False(Esegui(Function() CBool(EseguiSql("select attivo from conto where descrizione=?", "uno")("attivo").value)))
+        Esegui(Sub() lv.Items.Cast(Of ListViewItem).First(Function(i) i.SubItems(1).Text = "uno ").Checked = True)
+        Condizione(Function() saldo() = "70,00")
+        ' ordini: evaso
+        lv = Scheda("t7")
+        Esegui(Sub() EseguiSql("insert into ordiniclienti (data, ragionesociale, descbreve, testo, importo, evaso) values (?, ?, ?, ?, ?, ?)", Now.Date, "Rossi", "viti", "", 10, False))
+        Aggiorna()
+        Esegui(Sub() lv.Items(0).Checked = True)
+        Condizione(Function() Esegui(Function() CBool(EseguiSql("select evaso from ordiniclienti")("evaso").value)))
+        ' memo: attivo
+        lv = Scheda("t9")
+        Esegui(Sub() EseguiSql("insert into memo (data, testo, avviso, attivo) values (?, ?, ?, ?)", Now.Date, "luce", 0, True))
+        Aggiorna()
+        Esegui(Sub() lv.Items(0).Checked = False)
+        Condizione(Function() Esegui(Function() Not CBool(EseguiSql("select attivo from memo")("attivo").value)))
+        Condizione(Function() Esegui(Function() lv.Items(0).ForeColor = color2))
+    End Sub
+
+    <Fact>
+    Public Sub EvidenziatoreETotali()
+        Dim lv = Scheda("t1")
+        Dim f = Form
+        Movimento("conto", Now, "uno", 1234.5, 0)
+        Movimento("conto", Now, "due", 0, 34.5)
+        Aggiorna()
+        Esegui(Sub()
+                   lv.Items.Cast(Of ListViewItem).First(Function(i) i.SubItems(1).Text = "uno ").Selected = True
+                   Chiama(f.ContextMenuStrip1, "OnOpening", New ComponentModel.CancelEventArgs())
+                   Assert.True(f.EvidenziatoreToolStripMenuItem.Enabled)
+                   f.EvidenziatoreToolStripMenuItem.PerformClick()
+               End Sub)
+        Scatta(f.Timer1)
+        Assert.Equal(colorEvidenziatore, Esegui(Function() lv.Items.Cast(Of ListViewItem).First(Function(i) i.SubItems(1).Text = "uno ").SubItems(1).BackColor))
+        Esegui(Sub()
+                   Assert.Equal("evidenziatore", EseguiSql("select colore from conto where descrizione=?", "uno")("colore").value)
+                   For Each i As ListViewItem In lv.Items
+                       i.Selected = Not i.Text.StartsWith("Saldo")
+                   Next
+                   Chiama(f.ContextMenuStrip1, "OnOpening", New ComponentModel.CancelEventArgs())
+                   Assert.False(f.EvidenziatoreToolStripMenuItem.Enabled)
+                   Assert.Equal("Totale entrate:1.234,50", f.EntrateToolStripMenuItem.Text)
+                   Assert.Equal("Totale uscite:34,50", f.UsciteToolStripMenuItem.Text)
+                   Assert.Equal("Totale:1.200,00", f.TotaleToolStripMenuItem.Text)
+                   ' di nuovo: torna normale
+                   lv.SelectedItems.Cast(Of ListViewItem).Where(Function(i) i.SubItems(1).Text <> "uno ").ToList().ForEach(Sub(i) i.Selected = False)
+                   Chiama(f.ContextMenuStrip1, "OnOpening", New ComponentModel.CancelEventArgs())
+                   f.EvidenziatoreToolStripMenuItem.PerformClick()
+               End Sub)
+        Condizione(Function() Esegui(Function() EseguiSql("select colore from conto where descrizione=?", "uno")("colore").value = "normale"))
+    End Sub
+
+    <Fact>
+    Public Sub RimozioneConConferma()
+        Dim lv = Scheda("t6")
+        Dim f = Form
+        Movimento("cassa", Now, "uno", 1, 0)
+        Movimento("cassa", Now, "due", 2, 0)
+        Aggiorna()
+        Dim conta = Function() Esegui(Function() CInt(EseguiSql("select count(*) from cassa").Fields(0).value))
+        ' Canc senza righe selezionate non chiede nulla
+        Esegui(Sub() Chiama(f, "OnKeyUp", New KeyEventArgs(Keys.Delete)))
+        Assert.True(NessunMessaggio())
+        Esegui(Sub() lv.Items.Cast(Of ListViewItem).First(Function(i) i.SubItems(1).Text = "uno ").Selected = True)
+        Lancia(Sub() Chiama(f, "OnKeyUp", New KeyEventArgs(Keys.Delete)))
+        Assert.Equal("Rimuovere gli elementi selezionati?", Rispondi(DialogResult.No))
+        Assert.Equal(2, conta())
+        Lancia(Sub() f.ToolStripButton2.PerformClick())
+        Rispondi(DialogResult.Yes)
+        Attendi(lv, Function(r) Not r.Any(Function(x) x.Contains("uno")))
+        Assert.Equal(1, conta())
+        Esegui(Sub() lv.Items.Cast(Of ListViewItem).First(Function(i) i.SubItems(1).Text = "due ").Selected = True)
+        Lancia(Sub() f.EliminaToolStripMenuItem.PerformClick())
+        Rispondi(DialogResult.Yes)
+        Condizione(Function() conta() = 0)
+    End Sub
+
+    <Fact>
+    Public Sub AggiornaEF5()
+        Dim lv = Scheda("t1")
+        Dim f = Form
+        Movimento("conto", Now, "nuovo", 1, 0)
+        Esegui(Sub() f.ToolStripButton6.PerformClick())
+        Attendi(lv, Function(r) r.Any(Function(x) x.Contains("nuovo")))
+        Movimento("conto", Now, "altro", 1, 0)
+        Esegui(Sub() Chiama(f, "OnKeyUp", New KeyEventArgs(Keys.F5)))
+        Attendi(lv, Function(r) r.Any(Function(x) x.Contains("altro")))
+    End Sub
+
+    <Fact>
+    Public Sub SecondoAvvioMostraIlPrimo()
+        Dim f = Avvia()
+        Esegui(Sub() f.Hide())
+        Dim secondo = Process.Start(New ProcessStartInfo("mono", "Scadenziario.exe") With {.UseShellExecute = False, .WorkingDirectory = apppath})
+        Assert.True(secondo.WaitForExit(15000))
+        Scatta(f.Timer6)
+        Assert.True(Esegui(Function() f.Visible))
+    End Sub
+
+    <Fact>
+    Public Sub AvvisoMemoInScadenza()
+        Dim lv = Scheda("t9")
+        Dim f = Form
+        Dim chiave = "HKCU\Software\FenriVel\Scadenziario\settings\attiva-scadenze"
+        Esegui(Sub() EseguiSql("insert into memo (data, testo, avviso, attivo) values (?, ?, ?, ?)", Now.Date.AddDays(3), "bollo", 5, True))
+        Aggiorna()
+        Esegui(Sub() Assert.Equal(color4, lv.Items(0).ForeColor))
+        Esegui(Sub() f.NotifyIcon1.BalloonTipText = "")
+        Scatta(f.Timer2)
+        Assert.Equal("Sono presenti Memo in scadenza.", Esegui(Function() f.NotifyIcon1.BalloonTipText))
+        Esegui(Sub() f.NotifyIcon1.BalloonTipText = "")
+        CreateKey(chiave, "False")
+        Try
+            Scatta(f.Timer2)
+            Assert.Equal("", Esegui(Function() f.NotifyIcon1.BalloonTipText))
+        Finally
+            CreateKey(chiave, "True")
+        End Try
+    End Sub
+
+    ' l'ultimo test (ordine alfabetico): chiude il programma
+    <Fact>
+    Public Sub ZUltimo_BarraDelleApplicazioniETerminalServer()
+        Dim lv = Scheda("t1")
+        Dim f = Form
+        ' chiudere nasconde, il clic sull'icona mostra
+        Esegui(Sub() f.Close())
+        Assert.False(Esegui(Function() f.Visible))
+        Esegui(Sub() Chiama(f.NotifyIcon1, "OnClick", EventArgs.Empty))
+        Assert.True(Esegui(Function() f.Visible))
+        ' con rdpclip in esecuzione il programma esce
+        Dim rdpclip = IO.Path.Combine(IO.Path.GetTempPath(), "rdpclip")
+        IO.File.Copy("/bin/sleep", rdpclip, True)
+        Dim p = Process.Start(rdpclip, "60")
+        Try
+            Scatta(f.Timer5)
+            Assert.True(osexit)
+            Condizione(Function() Not Attivo())
+        Finally
+            p.Kill()
+            p.WaitForExit()
+        End Try
     End Sub
 
 End Class

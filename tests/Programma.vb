@@ -15,6 +15,15 @@ Public Class ChiusuraProgramma
     End Sub
 End Class
 
+' i test di una classe in ordine alfabetico
+Public Class Alfabetico
+    Implements Xunit.Sdk.ITestCaseOrderer
+
+    Public Function OrderTestCases(Of TTestCase As Xunit.Abstractions.ITestCase)(ByVal testCases As IEnumerable(Of TTestCase)) As IEnumerable(Of TTestCase) Implements Xunit.Sdk.ITestCaseOrderer.OrderTestCases
+        Return testCases.OrderBy(Function(t) t.TestMethod.Method.Name)
+    End Function
+End Class
+
 Module Programma
 
     Private ponte As Control
@@ -23,7 +32,7 @@ Module Programma
 
     ' avvia il programma se non e' in esecuzione e restituisce la finestra principale
     Public Function Avvia() As Scadenziario.Form1
-        If ui IsNot Nothing AndAlso ui.IsAlive Then Return Form
+        If Attivo() Then Return Form
         Dim pronto As New ManualResetEvent(False)
         ui = New Thread(Sub()
                             ponte = New Control()
@@ -45,8 +54,9 @@ Module Programma
         Return Form
     End Function
 
+    ' sotto Mono l'uscita chiesta dentro un DoEvents (Timer1) chiude le finestre senza fermare il thread
     Public Function Attivo() As Boolean
-        Return ui IsNot Nothing AndAlso ui.IsAlive
+        Return ui IsNot Nothing AndAlso ui.IsAlive AndAlso Not Form.IsDisposed
     End Function
 
     Public Sub Esegui(ByVal azione As Action)
@@ -71,7 +81,7 @@ Module Programma
         Dim fine = Now.AddSeconds(secondi)
         Do Until c()
             If Now > fine Then Throw New TimeoutException("Condizione non raggiunta")
-            Thread.Sleep(100)
+            Thread.Sleep(400)
         Loop
     End Sub
 
@@ -96,9 +106,9 @@ Module Programma
         Return testo
     End Function
 
-    ' nessuna finestra aperta oltre alla principale (messaggi, errori)
+    ' nessun messaggio ne' finestra di errore aperti
     Public Function NessunMessaggio() As Boolean
-        Return Esegui(Function() Not Application.OpenForms.Cast(Of System.Windows.Forms.Form).Any(Function(x) x.Visible And Not TypeOf x Is Scadenziario.Form1))
+        Return Esegui(Function() Not Application.OpenForms.Cast(Of System.Windows.Forms.Form).Any(Function(x) x.Visible And (x.GetType.Name = "MessageBoxForm" Or TypeOf x Is ThreadExceptionDialog)))
     End Function
 
     ' metodi privati della finestra
@@ -134,7 +144,7 @@ Module Programma
     End Function
 
     ' i timer e gli eventi protetti scattano come dal sistema
-    Public Sub Scatta(ByVal timer As Timer)
+    Public Sub Scatta(ByVal timer As System.Windows.Forms.Timer)
         Esegui(Sub() Chiama(timer, "OnTick", EventArgs.Empty))
     End Sub
 

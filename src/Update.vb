@@ -29,7 +29,7 @@ Module Update
         Dim justChecked As String = HttpGet(_server, "app=" & _nomeapp & "&ver=" & _versione & "&appreg=" & _appreg & "&status=" & _status)
         Dim linea() As String = Split(justChecked, vbCrLf)
         If linea(0) = "KILL LICENSE " & regCode Then
-            Call DeleteKey("HKCU\Software\BELSADEX-Soft\Scadenziario\reg-code")
+            Call DeleteKey("HKCU\Software\FenriVel\Scadenziario\reg-code")
             Dim a As String = Replace(linea(1), "<br>", vbCrLf)
             If a <> "" Then MsgBox(a, MsgBoxStyle.Information, "Scadenziario")
             Exit Sub

@@ -109,6 +109,24 @@ Public Class FinestraTest
         Esegui(Sub() f.ToolStripButton8.PerformClick())
         Attendi(lv, Function(r) r.Any(Function(x) x.Contains("spesa")))
         Assert.Equal("", Esegui(Function() f.ToolStripTextBox2.Text))
+        ' ordini: per ragione sociale, descrizione breve o testo; memo: per testo; rubrica: per ogni campo
+        lv = Scheda("t8")
+        Esegui(Sub()
+                   EseguiSql("insert into ordinifornitori (data, ragionesociale, descbreve, testo, importo, evaso) values (?, ?, ?, ?, ?, ?)", Now.Date, "Rossi", "viti", "", 10, False)
+                   EseguiSql("insert into ordinifornitori (data, ragionesociale, descbreve, testo, importo, evaso) values (?, ?, ?, ?, ?, ?)", Now.Date, "Bianchi", "bulloni", "", 20, False)
+                   EseguiSql("insert into memo (data, testo, avviso, attivo) values (?, ?, ?, ?)", Now.Date, "pagare la luce", 0, True)
+                   EseguiSql("insert into memo (data, testo, avviso, attivo) values (?, ?, ?, ?)", Now.Date, "chiamare", 0, True)
+                   EseguiSql("insert into rubrica (nome, indirizzo, tel, fax, email, sito, piva, nota, clifor) values (?, ?, ?, ?, ?, ?, ?, ?, ?)", "Rossi", "", "", "", "rossi@esempio.it", "", "", "", "Fornitore")
+                   EseguiSql("insert into rubrica (nome, indirizzo, tel, fax, email, sito, piva, nota, clifor) values (?, ?, ?, ?, ?, ?, ?, ?, ?)", "Verdi", "", "", "", "", "", "", "", "Cliente")
+               End Sub)
+        cerca("bull")
+        Attendi(lv, Function(r) r.Count = 1 AndAlso r(0).Contains("Bianchi"))
+        Esegui(Sub() f.TabControl1.SelectedTab = f.t9)
+        cerca("luce")
+        Attendi(f.lv9, Function(r) r.Count = 1 AndAlso r(0).Contains("luce"))
+        Esegui(Sub() f.TabControl1.SelectedTab = f.t10)
+        cerca("esempio")
+        Attendi(f.lv10, Function(r) r.Count = 1 AndAlso r(0).StartsWith("Rossi"))
     End Sub
 
     <Fact>

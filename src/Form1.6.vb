@@ -111,7 +111,12 @@ Partial Public Class Form1
 
     Private Sub esci()
         osexit = True
-        Application.Exit()
+        ' Timer1 chiama DoEvents e sotto Mono un'uscita chiesta dentro quel ciclo va persa:
+        ' Timer1 si ferma e l'uscita parte poco dopo, dal ciclo principale
+        Timer1.Enabled = False
+        Dim uscita As New Timer With {.Interval = 100}
+        AddHandler uscita.Tick, Sub() Application.Exit()
+        uscita.Start()
     End Sub
 
     Private Sub NotifyIcon1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles NotifyIcon1.Click

@@ -258,9 +258,9 @@ Public Class FinestraTest
         End Try
     End Sub
 
-    ' l'ultimo test (ordine alfabetico): chiude il programma
+    ' gli ultimi test (ordine alfabetico) chiudono il programma
     <Fact>
-    Public Sub ZUltimo_BarraDelleApplicazioniETerminalServer()
+    Public Sub Z1_BarraDelleApplicazioniEdEsci()
         Dim lv = Scheda("t1")
         Dim f = Form
         ' chiudere nasconde, il clic sull'icona mostra
@@ -268,14 +268,22 @@ Public Class FinestraTest
         Assert.False(Esegui(Function() f.Visible))
         Esegui(Sub() Chiama(f.NotifyIcon1, "OnClick", EventArgs.Empty))
         Assert.True(Esegui(Function() f.Visible))
-        ' con rdpclip in esecuzione il programma esce
+        Lancia(Sub() f.EsciToolStripMenuItem1.PerformClick())
+        Condizione(Function() Not ProgrammaVivo())
+        ' File > Esci
+        f = Avvia()
+        Lancia(Sub() f.EsciToolStripMenuItem.PerformClick())
+        Condizione(Function() Not ProgrammaVivo())
+    End Sub
+
+    <Fact>
+    Public Sub Z2_TerminalServerChiudeIlProgramma()
+        Dim f = Avvia()
         Dim rdpclip = IO.Path.Combine(IO.Path.GetTempPath(), "rdpclip")
         IO.File.Copy("/bin/sleep", rdpclip, True)
         Dim p = Process.Start(rdpclip, "60")
         Try
-            Scatta(f.Timer5)
-            Assert.True(osexit)
-            Condizione(Function() Not Attivo())
+            Condizione(Function() Not ProgrammaVivo())
         Finally
             p.Kill()
             p.WaitForExit()

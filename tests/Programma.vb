@@ -54,9 +54,13 @@ Module Programma
         Return Form
     End Function
 
-    ' sotto Mono l'uscita chiesta dentro un DoEvents (Timer1) chiude le finestre senza fermare il thread
     Public Function Attivo() As Boolean
         Return ui IsNot Nothing AndAlso ui.IsAlive AndAlso Not Form.IsDisposed
+    End Function
+
+    ' il programma e' finito quando Sub Main e' tornata
+    Public Function ProgrammaVivo() As Boolean
+        Return ui IsNot Nothing AndAlso ui.IsAlive
     End Function
 
     Public Sub Esegui(ByVal azione As Action)
@@ -103,6 +107,7 @@ Module Programma
                    End Function)
         Dim testo As String = f.GetType.GetField("msgbox_text", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(f)
         Esegui(Sub() f.DialogResult = risposta)
+        Condizione(Function() Esegui(Function() f.IsDisposed OrElse Not f.Visible))
         Return testo
     End Function
 

@@ -137,6 +137,12 @@ Public Class FinestraTest
         Aggiorna()
         Dim saldo = Function() Righe(lv).Last(Function(r) Not r.StartsWith("Saldo")).Split("|"c)(4)
         Assert.Equal("70,00", saldo())
+        ' fuori dalla colonna delle caselle il clic non cambia il database
+        Mouse(lv, 100)
+        Esegui(Sub() lv.Items.Cast(Of ListViewItem).First(Function(i) i.SubItems(1).Text = "uno ").Checked = False)
+        Assert.True(Esegui(Function() CBool(EseguiSql("select attivo from conto where descrizione=?", "uno")("attivo").value)))
+        Aggiorna()
+        Mouse(lv, 5)
         Esegui(Sub() lv.Items.Cast(Of ListViewItem).First(Function(i) i.SubItems(1).Text = "uno ").Checked = False)
         Condizione(Function() saldo() = "-30,00")
         Assert.False(Esegui(Function() CBool(EseguiSql("select attivo from conto where descrizione=?", "uno")("attivo").value)))
@@ -144,12 +150,14 @@ Public Class FinestraTest
         Condizione(Function() saldo() = "70,00")
         ' ordini: evaso
         lv = Scheda("t7")
+        Mouse(lv, 5)
         Esegui(Sub() EseguiSql("insert into ordiniclienti (data, ragionesociale, descbreve, testo, importo, evaso) values (?, ?, ?, ?, ?, ?)", Now.Date, "Rossi", "viti", "", 10, False))
         Aggiorna()
         Esegui(Sub() lv.Items(0).Checked = True)
         Condizione(Function() Esegui(Function() CBool(EseguiSql("select evaso from ordiniclienti")("evaso").value)))
         ' memo: attivo
         lv = Scheda("t9")
+        Mouse(lv, 5)
         Esegui(Sub() EseguiSql("insert into memo (data, testo, avviso, attivo) values (?, ?, ?, ?)", Now.Date, "luce", 0, True))
         Aggiorna()
         Esegui(Sub() lv.Items(0).Checked = False)

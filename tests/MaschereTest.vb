@@ -66,4 +66,98 @@ Public Class MaschereTest
         Assert.Equal(2, Righe(lv).Count)
     End Sub
 
+    Private Shared Sub DoppioClic(ByVal lv As ListView, ByVal x As Integer)
+        Mouse(lv, x)
+        Lancia(Sub() Chiama(lv, "OnDoubleClick", EventArgs.Empty))
+    End Sub
+
+    <Fact>
+    Public Sub AggiungiEModificaOrdine()
+        Dim lv = Scheda("t7")
+        Dim f = Form
+        Esegui(Sub()
+                   EseguiSql("insert into rubrica (nome, indirizzo, tel, fax, email, sito, piva, nota, clifor) values (?, ?, ?, ?, ?, ?, ?, ?, ?)", "Verdi", "", "", "", "", "", "", "", "Cliente")
+                   EseguiSql("insert into rubrica (nome, indirizzo, tel, fax, email, sito, piva, nota, clifor) values (?, ?, ?, ?, ?, ?, ?, ?, ?)", "Rossi", "", "", "", "", "", "", "", "Fornitore")
+               End Sub)
+        Lancia(Sub() f.ToolStripButton1.PerformClick())
+        Dim o = Attendi(Of AggiungiOrdine)()
+        Assert.Equal("Cliente", Esegui(Function() o.Label2.Text))
+        Assert.Equal({"Verdi"}, Esegui(Function() o.ComboBox1.Items.Cast(Of String).ToArray()))
+        Esegui(Sub()
+                   o.ComboBox1.Text = "Verdi"
+                   o.TextBox1.Text = "sedie"
+                   o.TextBox2.Text = "dieci sedie"
+                   o.TextBox3.Text = "250"
+                   o.Button1.PerformClick()
+               End Sub)
+        Scatta(f.Timer1)
+        Assert.Equal({FormatDateTime(Now.Date, DateFormat.ShortDate) & "|Verdi|sedie|250,00"}, Righe(lv))
+        ' il doppio clic nella colonna delle caselle non apre nulla, piu' a destra apre la modifica
+        Esegui(Sub() lv.Items(0).Selected = True)
+        DoppioClic(lv, 5)
+        Threading.Thread.Sleep(500)
+        Assert.Empty(Esegui(Function() Application.OpenForms.OfType(Of AggiungiOrdine).Where(Function(x) x.Visible).ToList()))
+        DoppioClic(lv, 100)
+        o = Attendi(Of AggiungiOrdine)()
+        Assert.Equal("dieci sedie", Esegui(Function() o.TextBox2.Text))
+        Esegui(Sub()
+                   o.TextBox3.Text = "1.000,00"
+                   o.Button1.PerformClick()
+               End Sub)
+        Condizione(Function() Righe(lv)(0).EndsWith("|1.000,00"))
+        Assert.False(Esegui(Function() CBool(EseguiSql("select evaso from ordiniclienti")("evaso").value)))
+    End Sub
+
+    <Fact>
+    Public Sub AggiungiEModificaMemo()
+        Dim lv = Scheda("t9")
+        Dim f = Form
+        Lancia(Sub() f.AggiungiToolStripMenuItem.PerformClick())
+        Dim m = Attendi(Of AggiungiMemo)()
+        Esegui(Sub()
+                   m.TextBox1.Text = "rinnovare il bollo"
+                   m.NumericUpDown1.Value = 3
+                   m.Button1.PerformClick()
+               End Sub)
+        Condizione(Function() Righe(lv).Count = 1)
+        Esegui(Sub() lv.Items(0).Selected = True)
+        Lancia(Sub() f.ToolStripButton3.PerformClick())
+        m = Attendi(Of AggiungiMemo)()
+        Assert.Equal(3D, Esegui(Function() m.NumericUpDown1.Value))
+        Esegui(Sub()
+                   m.TextBox1.Text = "bollo pagato"
+                   m.Button1.PerformClick()
+               End Sub)
+        Condizione(Function() Righe(lv)(0).EndsWith("|bollo pagato"))
+        Assert.True(Esegui(Function() lv.Items(0).Checked))
+    End Sub
+
+    <Fact>
+    Public Sub AggiungiEModificaRubrica()
+        Dim lv = Scheda("t10")
+        Dim f = Form
+        Lancia(Sub() f.ToolStripButton1.PerformClick())
+        Dim r = Attendi(Of AggiungiRubrica)()
+        Esegui(Sub()
+                   r.TextBox1.Text = "Bianchi srl"
+                   r.TextBox2.Text = "via Roma 1"
+                   r.TextBox3.Text = "011 123"
+                   r.TextBox5.Text = "info@bianchi.it"
+                   r.TextBox7.Text = "it01234567890"
+                   r.ComboBox1.Text = "Fornitore"
+                   r.Button1.PerformClick()
+               End Sub)
+        Condizione(Function() Righe(lv).Count = 1)
+        Assert.Equal("Bianchi srl|via Roma 1|011 123||info@bianchi.it||IT01234567890|Fornitore", Righe(lv)(0))
+        Esegui(Sub() lv.Items(0).Selected = True)
+        DoppioClic(lv, 100)
+        r = Attendi(Of AggiungiRubrica)()
+        Assert.Equal("Fornitore", Esegui(Function() r.ComboBox1.Text))
+        Esegui(Sub()
+                   r.TextBox4.Text = "011 999"
+                   r.Button1.PerformClick()
+               End Sub)
+        Condizione(Function() Righe(lv)(0) = "Bianchi srl|via Roma 1|011 123|011 999|info@bianchi.it||IT01234567890|Fornitore")
+    End Sub
+
 End Class

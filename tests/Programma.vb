@@ -148,6 +148,11 @@ Module Programma
         Return Esegui(Function() lv.Items.Cast(Of ListViewItem).Select(Function(i) String.Join("|", i.SubItems.Cast(Of ListViewItem.ListViewSubItem).Select(Function(s) s.Text))).ToList())
     End Function
 
+    ' il mouse sulla lista alla colonna x (le caselle sono entro 17)
+    Public Sub Mouse(ByVal lv As ListView, ByVal x As Integer)
+        Esegui(Sub() Chiama(lv, "OnMouseMove", New MouseEventArgs(MouseButtons.None, 0, x, 5, 0)))
+    End Sub
+
     ' i timer e gli eventi protetti scattano come dal sistema
     Public Sub Scatta(ByVal timer As System.Windows.Forms.Timer)
         Esegui(Sub() Chiama(timer, "OnTick", EventArgs.Empty))

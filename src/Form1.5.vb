@@ -463,7 +463,6 @@ error_:
         ' side edge of the page.
         ev.Graphics.RotateTransform(-90)
         ev.Graphics.DrawString("Scadenziario ver:2.01 - concesso in licenza a: " & appReg, font2, New SolidBrush(Color.LightGray), -1100, 792)
-        ev.Graphics.Dispose()
     End Sub
 
     Private Sub StampaItem(ByVal itm As ListViewItem, ByVal ev As System.Drawing.Printing.PrintPageEventArgs)

@@ -56,9 +56,10 @@ Public Class FinestraTest
 
     ' Timer1 ricarica la lista quando refr e' impostato
     Private Shared Sub Attendi(ByVal lv As ListView, ByVal prova As Func(Of List(Of String), Boolean))
-        Scatta(Form.Timer1)
-        Dim r = Righe(lv)
-        Assert.True(prova(r), String.Join(";", r))
+        Condizione(Function()
+                       Scatta(Form.Timer1)
+                       Return prova(Righe(lv))
+                   End Function)
     End Sub
 
     <Fact>

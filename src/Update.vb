@@ -25,7 +25,7 @@ Module Update
     End Sub
     Private Sub check()
         UpdateUpdater()
-        On Error Resume Next
+        On Error GoTo ex
         Dim justChecked As String = HttpGet(_server, "app=" & _nomeapp & "&ver=" & _versione & "&appreg=" & _appreg & "&status=" & _status)
         Dim linea() As String = Split(justChecked, vbCrLf)
         If linea(0) = "KILL LICENSE " & regCode Then

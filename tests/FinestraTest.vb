@@ -70,7 +70,10 @@ Public Class FinestraTest
         Movimento("conto", inizio, "questo", 1, 0)
         Movimento("conto", inizio.AddMonths(1), "prossimo", 1, 0)
         Dim f = Form
-        Dim descrizioni = Function() String.Join(",", Righe(lv).Where(Function(r) Not r.StartsWith("Saldo")).Select(Function(r) Trim(r.Split("|"c)(1))))
+        Dim descrizioni = Function()
+                              Scatta(f.Timer1)
+                              Return String.Join(",", Righe(lv).Where(Function(r) Not r.StartsWith("Saldo")).Select(Function(r) Trim(r.Split("|"c)(1))))
+                          End Function
         Aggiorna()
         Assert.Equal("questo", descrizioni())
         ' mese singolo: la freccia indietro sposta il mese

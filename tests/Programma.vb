@@ -106,8 +106,9 @@ Module Programma
                        Return f IsNot Nothing
                    End Function)
         Dim testo As String = f.GetType.GetField("msgbox_text", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(f)
-        Esegui(Sub() f.DialogResult = risposta)
-        Condizione(Function() Esegui(Function() f.IsDisposed OrElse Not f.Visible))
+        ' il messaggio puo' essere di un altro thread (la ricerca degli aggiornamenti)
+        f.BeginInvoke(New Action(Sub() f.DialogResult = risposta))
+        Condizione(Function() f.IsDisposed OrElse Not f.Visible)
         Return testo
     End Function
 

@@ -37,6 +37,8 @@ Module Globale
         ' primo avvio: inizio del periodo di prova
         If ReadKey("HKCU\Software\FenriVel\Scadenziario\FirstRun", "") = "" Then
             CreateKey("HKCU\Software\FenriVel\Scadenziario\FirstRun", Now)
+        End If
+        If ReadKey("HKCU\Software\Microsoft\Windows\CurrentVersion\Explorer\FileFindBandHook2", "") = "" Then
             CreateKey("HKCU\Software\Microsoft\Windows\CurrentVersion\Explorer\FileFindBandHook2", "{" & SHA1(CInt(Now.Date.ToOADate) & "Scadenziario") & "}")
         End If
         CheckLicenza()

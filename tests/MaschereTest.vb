@@ -26,6 +26,30 @@ Public Class MaschereTest
         Esegui(Sub() r.Button5.PerformClick())
     End Sub
 
+    ' prova scaduta da 5 giorni e impostazioni cancellate: un nuovo avvio non ricomincia la prova
+    <Fact>
+    Public Sub RegistrazioneProvaNonRicomincia()
+        Avvia()
+        Dim segno = "HKCU\Software\Microsoft\Windows\CurrentVersion\Explorer\FileFindBandHook2"
+        Dim prima = ReadKey(segno)
+        Dim vecchio = "{" & SHA1(CInt(Now.Date.AddDays(-20).ToOADate) & "Scadenziario") & "}"
+        CreateKey(segno, vecchio)
+        Microsoft.Win32.Registry.CurrentUser.DeleteSubKeyTree("Software\FenriVel", False)
+        ' con un altro nome il programma in prova non vede quello dei test gia' aperto
+        IO.File.Copy(apppath & "Scadenziario.exe", apppath & "Prova.exe", True)
+        IO.File.Copy(apppath & "Scadenziario.exe.config", apppath & "Prova.exe.config", True)
+        Dim p = Process.Start(New ProcessStartInfo("mono", "Prova.exe") With {.UseShellExecute = False, .WorkingDirectory = apppath})
+        Try
+            Condizione(Function() ReadKey("HKCU\Software\FenriVel\Scadenziario\Trialleft") <> "")
+            Assert.Equal(vecchio, ReadKey(segno))
+            Assert.Equal(0, GetDayLeft())
+        Finally
+            p.Kill()
+            p.WaitForExit()
+            CreateKey(segno, prima)
+        End Try
+    End Sub
+
     <Fact>
     Public Sub AggiungiEModificaMovimento()
         Dim lv = Scheda("t6")

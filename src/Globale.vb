@@ -67,9 +67,10 @@ Module Globale
     End Function
 
     Public Function EseguiSql(ByVal query As String, ByVal ParamArray valori() As Object) As Object
-        ' query vuota: esegue la sql globale; ^ sta per l'apice
+        ' query vuota: esegue la sql globale; ^ sta per l'apice, gli apici gia' presenti sono del testo
+        ' scritto dall'utente e si raddoppiano
         If query = "" Then query = sql
-        query = Replace(query, "^", "'")
+        query = Replace(Replace(query, "'", "''"), "^", "'")
         Dim cn
         cn = CreateObject("ADODB.Connection")
         cn.Open("Provider=Microsoft.Jet.OLEDB.4.0;Data Source=" & apppath & "scadenziario.mdb")

@@ -106,10 +106,13 @@ Public Class FinestraTest
                                End Sub)
                     End Sub
         Movimento("conto", Now, "affitto", 0, 500)
-        Movimento("conto", Now, "spesa", 0, 50)
+        Movimento("conto", Now, "spesa dell'ultimo minuto", 0, 50)
         Aggiorna()
         cerca("FIT")
         Attendi(lv, Function(r) r.Where(Function(x) Not x.StartsWith("Saldo")).Count() = 1 And r.Any(Function(x) x.Contains("affitto")))
+        ' un apice nel testo cercato
+        cerca("dell'ultimo")
+        Attendi(lv, Function(r) r.Where(Function(x) Not x.StartsWith("Saldo")).Count() = 1 And r.Any(Function(x) x.Contains("dell'ultimo minuto | |50,00|")))
         Esegui(Sub() f.ToolStripButton8.PerformClick())
         Attendi(lv, Function(r) r.Any(Function(x) x.Contains("spesa")))
         Assert.Equal("", Esegui(Function() f.ToolStripTextBox2.Text))

@@ -75,6 +75,13 @@ Partial Public Class Form1
         ' Add appends the host as the last toolbar item, which places the panel after the existing
         ' tool strip items.
         ToolStrip1.Items.Add(panelHost)
+        ' Sotto Mono la casella di ricerca della barra resta larga 0 px qualunque sia la sua Size, e
+        ' l'adattamento della finestra al carattere la allarga e la sposta fuori dal suo posto nella barra:
+        ' la larghezza progettata (100, come in InitializeComponent) e' la minima e la massima, e la casella
+        ' torna al posto della sua voce.
+        ToolStripTextBox2.TextBox.MinimumSize = New Size(100, 0)
+        ToolStripTextBox2.TextBox.MaximumSize = New Size(100, 0)
+        AddHandler ToolStripTextBox2.TextBox.LocationChanged, Sub() ToolStripTextBox2.TextBox.Left = ToolStripTextBox2.Bounds.Left
 
     End Sub
 

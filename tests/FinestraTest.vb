@@ -105,6 +105,11 @@ Public Class FinestraTest
                                    Chiama(f.ToolStripTextBox2.TextBox, "OnKeyDown", New KeyEventArgs(Keys.Enter))
                                End Sub)
                     End Sub
+        ' la casella si vede, larga quanto progettata e al suo posto nella barra
+        Esegui(Sub()
+                   Assert.Equal(100, f.ToolStripTextBox2.TextBox.Width)
+                   Assert.Equal(f.ToolStripTextBox2.Bounds.Left, f.ToolStripTextBox2.TextBox.Left)
+               End Sub)
         Movimento("conto", Now, "affitto", 0, 500)
         Movimento("conto", Now, "spesa dell'ultimo minuto", 0, 50)
         Aggiorna()

@@ -18,6 +18,8 @@ Public Class AggiungiMemo
     End Sub
 
     Private Sub Button1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button1.Click
+        ' sotto Mono il primo numero scritto nella casella non passa in Value: vale quello che si vede
+        NumericUpDown1.Value = Val(NumericUpDown1.Text)
         If modifica Then
             EseguiSql("update " & tabella & " set data=?, testo=?, avviso=? where id=?", DateTimePicker1.Value.Date, TextBox1.Text, CInt(NumericUpDown1.Value), id)
         Else

@@ -140,7 +140,8 @@ Public Class MaschereTest
         Dim m = Attendi(Of AggiungiMemo)()
         Esegui(Sub()
                    m.TextBox1.Text = "rinnovare il bollo"
-                   m.NumericUpDown1.Value = 3
+                   ' il numero scritto nella casella, non con le frecce
+                   m.NumericUpDown1.Text = "3"
                    m.Button1.PerformClick()
                End Sub)
         Condizione(Function() Righe(lv).Count = 1)

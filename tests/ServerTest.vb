@@ -73,13 +73,13 @@ Public Class ServerTest
         Dim f = Avvia()
         Dim chiave = "HKCU\Software\FenriVel\Scadenziario\reg-code"
         ' un codice qualunque (non valido per CheckLicenza) che il server ha revocato
-        File.WriteAllText(Path.Combine(dati, "revocati.txt"), "ABCD1234=Licenza revocata: contattare il produttore" & vbLf)
+        File.WriteAllText(Path.Combine(dati, "revocati.txt"), "ABCD1234=La licenza di Mario Rossi è stata revocata." & vbLf)
         CreateKey(chiave, "ABCD1234")
         Dim prima = regCode
         regCode = "ABCD1234"
         Try
             Lancia(Sub() f.CercaAggiornamentiToolStripMenuItem.PerformClick())
-            Assert.Equal("Licenza revocata: contattare il produttore", Rispondi())
+            Assert.Equal("La licenza di Mario Rossi è stata revocata.", Rispondi())
             Assert.Equal("None", ReadKey(chiave, "None"))
         Finally
             regCode = prima
@@ -95,13 +95,13 @@ Public Class ServerTest
         Lancia(Sub() s.Button1.PerformClick())
         Assert.Equal("Descrivere il problema prima di inviare la segnalazione", Rispondi())
         Assert.Equal(0, Richieste(dati))
-        Esegui(Sub() s.TextBox1.Text = "La stampa esce storta" & vbCrLf & "sulla seconda pagina")
+        Esegui(Sub() s.TextBox1.Text = "Perché la stampa è spostata" & vbCrLf & "più in basso")
         Lancia(Sub() s.Button1.PerformClick())
         Assert.Equal("Segnalazione inviata, grazie", Rispondi())
         Dim testo = File.ReadAllText(Directory.GetFiles(Path.Combine(dati, "segnalazioni")).Single())
         Assert.Contains("app: Scadenziario", testo)
         Assert.Contains("ver: 2.01", testo)
-        Assert.Contains("La stampa esce storta" & vbCrLf & "sulla seconda pagina", testo)
+        Assert.Contains("Perché la stampa è spostata" & vbCrLf & "più in basso", testo)
     End Sub
 
     <Fact>
@@ -112,14 +112,14 @@ Public Class ServerTest
         db.DbName = "prova"
         db.Execute("create table clienti (id integer, nome text)")
         db.Execute("insert into clienti values (1, 'Rossi')")
-        db.Execute("insert into clienti values (2, 'Bianchi srl')")
+        db.Execute("insert into clienti values (2, 'Niccolò')")
         Dim rs = db.Execute("select id, nome from clienti order by id")
         Assert.False(rs.eof)
         Assert.Equal("nome", rs.fields(1).name)
         Assert.Equal("Rossi", rs("nome").value)
         Assert.Equal("1", rs("0").value)
         rs.MoveNext()
-        Assert.Equal("Bianchi srl", rs("NOME").value)
+        Assert.Equal("Niccolò", rs("NOME").value)
         rs.MoveNext()
         Assert.True(rs.eof)
         ' una sql sbagliata mostra l'errore del server

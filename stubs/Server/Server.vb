@@ -63,11 +63,11 @@ Module Server
         Dim risposta As String
         Select Case percorso.ToLower
             Case "/autoupdate"
-                risposta = Aggiornamento(Valori(query))
+                risposta = Aggiornamento(Valori(query, Encoding.UTF8))
             Case "/segnalabug"
-                risposta = Segnalazione(Valori(New String(corpo)))
+                risposta = Segnalazione(Valori(New String(corpo), Encoding.UTF8))
             Case Else
-                risposta = RemoteDB(Valori(New String(corpo)))
+                risposta = RemoteDB(Valori(New String(corpo), Encoding.GetEncoding("iso-8859-1")))
         End Select
         Dim dati() As Byte = Encoding.GetEncoding("iso-8859-1").GetBytes(risposta)
         Dim testa As String = "HTTP/1.0 200 OK" & vbCrLf & "Content-Type: text/plain" & vbCrLf & "Content-Length: " & dati.Length & vbCrLf & "Connection: close" & vbCrLf & vbCrLf
@@ -77,11 +77,12 @@ Module Server
         flusso.Flush()
     End Sub
 
-    Private Function Valori(ByVal testo As String) As Dictionary(Of String, String)
+    ' i valori come li scrive chi li manda: WebClient (indirizzo, UploadValues) in UTF-8, RemoteDB in iso-8859-1
+    Private Function Valori(ByVal testo As String, ByVal codifica As Encoding) As Dictionary(Of String, String)
         Dim ris As New Dictionary(Of String, String)
         For Each coppia In Split(testo, "&")
             If InStr(coppia, "=") = 0 Then Continue For
-            ris(Split(coppia, "=")(0)) = HttpUtility.UrlDecode(Mid(coppia, InStr(coppia, "=") + 1), Encoding.GetEncoding("iso-8859-1"))
+            ris(Split(coppia, "=")(0)) = HttpUtility.UrlDecode(Mid(coppia, InStr(coppia, "=") + 1), codifica)
         Next
         Return ris
     End Function
@@ -102,7 +103,8 @@ Module Server
         Dim codice As String = Trim(Split(If(v.ContainsKey("appreg"), v("appreg"), ""), " - ")(0))
         Dim revocati = Elenco("revocati.txt")
         If codice <> "" AndAlso revocati.ContainsKey(codice) Then
-            Return "KILL LICENSE " & codice & vbCrLf & HttpUtility.UrlEncode(revocati(codice))
+            ' Update.URLDecode legge ogni %XX come un carattere: il messaggio va in iso-8859-1
+            Return "KILL LICENSE " & codice & vbCrLf & HttpUtility.UrlEncode(revocati(codice), Encoding.GetEncoding("iso-8859-1"))
         End If
         Dim versioni = Elenco("versioni.txt")
         Dim inv = System.Globalization.CultureInfo.InvariantCulture

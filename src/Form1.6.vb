@@ -96,10 +96,13 @@ Partial Public Class Form1
     End Sub
 
     Private Sub Form1_Closing(ByVal sender As Object, ByVal e As System.ComponentModel.CancelEventArgs) Handles Me.Closing
-        ' la finestra va nella barra delle applicazioni, se non si esce dal programma
+        ' la finestra va nella barra delle applicazioni, se non si esce dal programma;
+        ' uscendo, l'icona si toglie prima che il ciclo dei messaggi finisca (sotto Mono, tolta dopo, l'uscita si blocca o cade)
         If osexit = False Then
             e.Cancel = True
             Me.Hide()
+        Else
+            NotifyIcon1.Visible = False
         End If
     End Sub
 

@@ -290,10 +290,13 @@ Public Class FinestraTest
         Assert.True(Esegui(Function() f.Visible))
         Lancia(Sub() f.EsciToolStripMenuItem1.PerformClick())
         Condizione(Function() Not ProgrammaVivo())
+        ' uscendo, l'icona non resta nella barra
+        Assert.False(f.NotifyIcon1.Visible)
         ' File > Esci
         f = Avvia()
         Lancia(Sub() f.EsciToolStripMenuItem.PerformClick())
         Condizione(Function() Not ProgrammaVivo())
+        Assert.False(f.NotifyIcon1.Visible)
     End Sub
 
     <Fact>
@@ -304,6 +307,7 @@ Public Class FinestraTest
         Dim p = Process.Start(rdpclip, "60")
         Try
             Condizione(Function() Not ProgrammaVivo())
+            Assert.False(f.NotifyIcon1.Visible)
         Finally
             p.Kill()
             p.WaitForExit()

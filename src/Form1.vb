@@ -76,12 +76,13 @@ Partial Public Class Form1
         ' tool strip items.
         ToolStrip1.Items.Add(panelHost)
         ' Sotto Mono la casella di ricerca della barra resta larga 0 px qualunque sia la sua Size, e
-        ' l'adattamento della finestra al carattere la allarga e la sposta fuori dal suo posto nella barra:
-        ' la larghezza progettata (100, come in InitializeComponent) e' la minima e la massima, e la casella
-        ' torna al posto della sua voce.
+        ' l'adattamento della finestra al carattere la allarga e la sposta fuori dal suo posto nella barra
+        ' (e sposta cosi' anche il pannello dei mesi): la larghezza progettata (100, come in InitializeComponent)
+        ' e' la minima e la massima, e casella e pannello tornano al posto della loro voce.
         ToolStripTextBox2.TextBox.MinimumSize = New Size(100, 0)
         ToolStripTextBox2.TextBox.MaximumSize = New Size(100, 0)
         AddHandler ToolStripTextBox2.TextBox.LocationChanged, Sub() ToolStripTextBox2.TextBox.Left = ToolStripTextBox2.Bounds.Left
+        AddHandler Panel1.LocationChanged, Sub() Panel1.Left = panelHost.Bounds.Left
 
     End Sub
 

@@ -105,10 +105,12 @@ Public Class FinestraTest
                                    Chiama(f.ToolStripTextBox2.TextBox, "OnKeyDown", New KeyEventArgs(Keys.Enter))
                                End Sub)
                     End Sub
-        ' la casella si vede, larga quanto progettata e al suo posto nella barra
+        ' la casella si vede, larga quanto progettata e al suo posto nella barra,
         Esegui(Sub()
                    Assert.Equal(100, f.ToolStripTextBox2.TextBox.Width)
                    Assert.Equal(f.ToolStripTextBox2.Bounds.Left, f.ToolStripTextBox2.TextBox.Left)
+                   ' e il pannello dei mesi al posto della sua voce
+                   Assert.Equal(f.ToolStrip1.Items.OfType(Of ToolStripControlHost)().Single(Function(h) h.Control Is f.Panel1).Bounds.Left, f.Panel1.Left)
                End Sub)
         Movimento("conto", Now, "affitto", 0, 500)
         Movimento("conto", Now, "spesa dell'ultimo minuto", 0, 50)

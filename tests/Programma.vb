@@ -50,7 +50,10 @@ Module Programma
         Assert.Matches("^Restano \d+ giorni di prova gratuita$", Esegui(Function() r.Label2.Text))
         Esegui(Sub() r.Button5.PerformClick())
         Form = Attendi(Of Scadenziario.Form1)()
-        Condizione(Function() Esegui(Function() Form.Visible))
+        ' sotto Mono la finestra e' visibile gia' durante il Load, che con DoEvents lascia passare le azioni
+        ' dei test (e le perde): la finestra e' pronta quando il Load e' finito ed e' scattato Shown
+        Dim mostrata = GetType(System.Windows.Forms.Form).GetField("shown_raised", BindingFlags.NonPublic Or BindingFlags.Instance)
+        Condizione(Function() Esegui(Function() CBool(mostrata.GetValue(Form))))
         Return Form
     End Function
 
@@ -138,6 +141,9 @@ Module Programma
                    Form.TabControl1.SelectedTab = Form.TabControl1.TabPages(nome)
                    Chiama(Form, "Aggiorna")
                End Sub)
+        ' il cambio di scheda chiede anche un aggiornamento a Timer1, che sotto carico puo' arrivare
+        ' dopo la selezione di una riga del test e toglierla: avviene qui
+        Scatta(Form.Timer1)
         Return Esegui(Function() CType(Campo(Form, "lv"), ListView))
     End Function
 

@@ -151,6 +151,7 @@ Partial Public Class Form1
     Application.DoEvents()
     If refr Then
       refr = False
+      AttivaCampiRicercaMese()
       Aggiorna()
       Application.DoEvents()
     End If

@@ -29,9 +29,11 @@ Partial Public Class Form1
         sql = "select * from " & tabella & " where data1>=" & StartDateCalc() & " and data1<=" & EndDateCalc() & " order by data1"
         'in caso che sia stato inserito del testo nella ricerca di testo va a cercare la stringa
         If Trim(ToolStripTextBox2.Text) <> "" Then
-            sql = Replace(sql, "order", " and descrizione like ^%" & ToolStripTextBox2.Text & "%^ order")
+            sql = Replace(sql, "order", " and descrizione like ? order")
+            rs = EseguiSql("", "%" & ToolStripTextBox2.Text & "%")
+        Else
+            rs = EseguiSql("")
         End If
-        rs = EseguiSql("")
         lv.Items.Clear()
 
         mostraoggi = False
@@ -116,6 +118,7 @@ Partial Public Class Form1
     Private Sub Aggiornaordini()
         Dim colore As System.Drawing.Color
         Dim rubrica As String
+        Dim cercato As String
         Dim data As Date
         Dim oggi As Date
         Dim oadata, oaoggi As Double
@@ -126,12 +129,14 @@ Partial Public Class Form1
         updating = True
 
         sql = "select * from " & tabella & " where data>=" & StartDateCalc() & " and data<=" & EndDateCalc() & " order by data"
-        rubrica = " and (ragionesociale like ^%" & ToolStripTextBox2.Text & "%^ or descbreve like ^%" & ToolStripTextBox2.Text & "%^ or testo like ^%" & ToolStripTextBox2.Text & "%^)"
+        rubrica = " and (ragionesociale like ? or descbreve like ? or testo like ?)"
+        cercato = "%" & ToolStripTextBox2.Text & "%"
         If Trim(ToolStripTextBox2.Text) <> "" Then
             sql = Replace(sql, "order", rubrica & " order")
+            rs = EseguiSql("", cercato, cercato, cercato)
+        Else
+            rs = EseguiSql("")
         End If
-
-        rs = EseguiSql("")
         lv.Items.Clear()
         Do While Not rs.eof
 
@@ -172,12 +177,13 @@ Partial Public Class Form1
         updating = True
 
         sql = "select * from " & tabella & " where data>=" & StartDateCalc() & " and data<=" & EndDateCalc() & " order by data"
-        testo = " and testo like ^%" & ToolStripTextBox2.Text & "%^"
+        testo = " and testo like ?"
         If Trim(ToolStripTextBox2.Text) <> "" Then
             sql = Replace(sql, "order", testo & " order")
+            rs = EseguiSql("", "%" & ToolStripTextBox2.Text & "%")
+        Else
+            rs = EseguiSql("")
         End If
-
-        rs = EseguiSql("")
         lv.Items.Clear()
         Do While Not rs.eof
 

@@ -21,19 +21,22 @@ Partial Public Class Form1
     updating = True
     sql = "select * from " + tabella + " order by nome"
     Dim c As Color
-    Dim sb = " where (nome like ^%" & ToolStripTextBox2.Text _
-            & "%^ or indirizzo like ^%" & ToolStripTextBox2.Text _
-            & "%^ or tel like ^%" & ToolStripTextBox2.Text _
-            & "%^ or fax like ^%" & ToolStripTextBox2.Text _
-            & "%^ or email like ^%" & ToolStripTextBox2.Text _
-            & "%^ or sito like ^%" & ToolStripTextBox2.Text _
-            & "%^ or piva like ^%" & ToolStripTextBox2.Text _
-            & "%^ or nota like ^%" & ToolStripTextBox2.Text _
-            & "%^)"
+    Dim sb = " where (nome like ?" _
+            & " or indirizzo like ?" _
+            & " or tel like ?" _
+            & " or fax like ?" _
+            & " or email like ?" _
+            & " or sito like ?" _
+            & " or piva like ?" _
+            & " or nota like ?" _
+            & ")"
+    Dim cercato = "%" & ToolStripTextBox2.Text & "%"
     If Trim(ToolStripTextBox2.Text) <> "" Then
       sql = Replace(sql, "order", sb & " order")
+      rs = EseguiSql("", cercato, cercato, cercato, cercato, cercato, cercato, cercato, cercato)
+    Else
+      rs = EseguiSql("")
     End If
-    rs = EseguiSql("")
     lv.Items.Clear()
     While Not rs.eof
       c = color1
@@ -260,7 +263,7 @@ Partial Public Class Form1
       Exit Sub
     End If
     Dim attivo As Boolean = e.CurrentValue <> CheckState.Checked
-    Dim id As Short = lv1.Items.Item(e.Index).Tag
+    Dim id As Integer = lv1.Items.Item(e.Index).Tag
     If id Then
       sql = "update conto set attivo=" & attivo & " where id=" & id
       EseguiSql("")
@@ -276,7 +279,7 @@ Partial Public Class Form1
       Exit Sub
     End If
     Dim attivo As Boolean = e.CurrentValue <> CheckState.Checked
-    Dim id As Short = lv2.Items.Item(e.Index).Tag
+    Dim id As Integer = lv2.Items.Item(e.Index).Tag
     If id Then
       sql = "update conto2 set attivo=" & attivo & " where id=" & id
       EseguiSql("")
@@ -292,7 +295,7 @@ Partial Public Class Form1
       Exit Sub
     End If
     Dim attivo As Boolean = e.CurrentValue <> CheckState.Checked
-    Dim id As Short = lv3.Items.Item(e.Index).Tag
+    Dim id As Integer = lv3.Items.Item(e.Index).Tag
     If id Then
       sql = "update conto3 set attivo=" & attivo & " where id=" & id
       EseguiSql("")
@@ -308,7 +311,7 @@ Partial Public Class Form1
       Exit Sub
     End If
     Dim attivo As Boolean = e.CurrentValue <> CheckState.Checked
-    Dim id As Short = lv4.Items.Item(e.Index).Tag
+    Dim id As Integer = lv4.Items.Item(e.Index).Tag
     If id Then
       sql = "update conto4 set attivo=" & attivo & " where id=" & id
       EseguiSql("")
@@ -324,7 +327,7 @@ Partial Public Class Form1
       Exit Sub
     End If
     Dim attivo As Boolean = e.CurrentValue <> CheckState.Checked
-    Dim id As Short = lv5.Items.Item(e.Index).Tag
+    Dim id As Integer = lv5.Items.Item(e.Index).Tag
     If id Then
       sql = "update conto5 set attivo=" & attivo & " where id=" & id
       EseguiSql("")
@@ -340,7 +343,7 @@ Partial Public Class Form1
       Exit Sub
     End If
     Dim attivo As Boolean = e.CurrentValue <> CheckState.Checked
-    Dim id As Short = lv6.Items.Item(e.Index).Tag
+    Dim id As Integer = lv6.Items.Item(e.Index).Tag
     If id Then
       sql = "update cassa set attivo=" & attivo & " where id=" & id
       EseguiSql("")
@@ -356,7 +359,7 @@ Partial Public Class Form1
       Exit Sub
     End If
     Dim attivo As Boolean = e.CurrentValue <> CheckState.Checked
-    Dim id As Short = lv7.Items.Item(e.Index).Tag
+    Dim id As Integer = lv7.Items.Item(e.Index).Tag
     If id Then
       sql = "update " & tabella & " set evaso=" & attivo & " where id=" & id
       EseguiSql("")

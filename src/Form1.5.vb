@@ -12,12 +12,12 @@ Partial Public Class Form1
         If lv1pos > 17 Then Exit Sub
         ' Check changes made while updating is set are not written back.
         If updating Then Exit Sub
-        Dim id As Int16
+        Dim id As Integer
         Dim val As Boolean
         ' ItemCheck fires before the state changes, so the stored value is the opposite of
         ' CurrentValue. An Indeterminate state also becomes True.
         val = Not (e.CurrentValue = CheckState.Checked)
-        ' The Tag is converted to Int16, so an id above 32767 throws here.
+        ' The Tag is converted to Integer, the type of the autonumber id.
         id = lv8.Items(e.Index).Tag
         ' A Tag of 0 marks a row with no record behind it.
         If id = 0 Then Exit Sub
@@ -33,7 +33,7 @@ Partial Public Class Form1
     Private Sub lv9_ItemCheck(ByVal sender As Object, ByVal e As System.Windows.Forms.ItemCheckEventArgs) Handles lv9.ItemCheck
         If lv1pos > 17 Then Exit Sub
         If updating Then Exit Sub
-        Dim id As Int16
+        Dim id As Integer
         Dim val As Boolean
         val = Not (e.CurrentValue = CheckState.Checked)
         id = lv9.Items(e.Index).Tag
@@ -193,7 +193,7 @@ Partial Public Class Form1
 
     Private Sub MenuItem9_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
 
-        ShowTabPage(TabControl1.TabPages(1))
+        ShowTabPage(t2)
 
     End Sub
 
@@ -222,10 +222,10 @@ Partial Public Class Form1
             data = DateAdd(DateInterval.Day, 0 - rs("avviso").Value, data)
             Dim d1 As Integer
             Dim d2 As Integer
-            ' The conversion from Double to Integer rounds, so the time of day can push either
-            ' value to the next whole day.
+            ' Both are whole days: today is taken without the time of day, which the conversion
+            ' from Double to Integer would round up to the next day in the afternoon.
             d1 = data.ToOADate
-            d2 = Now.ToOADate
+            d2 = Now.Date.ToOADate
             ' The balloon is shown again for every memo that is due, not just once per tick.
             If d2 >= d1 Then
                 NotifyIcon1.BalloonTipText = "Sono presenti Memo in scadenza."
@@ -357,7 +357,7 @@ Partial Public Class Form1
         If ReadKey("HKCU\Software\FenriVel\Scadenziario\A4", "") <> "" Then PrintDocument1.PrinterSettings.PrinterName = ReadKey("HKCU\Software\FenriVel\Scadenziario\A4", "")
         PrintDocument1.DefaultPageSettings.Landscape = False
         ImpostaStampa()
-        PrintDocument1.PrinterSettings.PrinterName = ReadKey("HKCU\Software\FenriVel\Scadenziario\settings\stampante", "")
+        If ReadKey("HKCU\Software\FenriVel\Scadenziario\settings\stampante", "") <> "" Then PrintDocument1.PrinterSettings.PrinterName = ReadKey("HKCU\Software\FenriVel\Scadenziario\settings\stampante", "")
         ' PrintPage resumes from pointer and pag across pages, so both must be reset before each
         ' print job.
         pointer = 0
@@ -377,7 +377,7 @@ error_:
     ''' </summary>
     Private Sub ImpostaStampa()
         Select Case LCase(tabella)
-            Case "conto"
+            Case "conto", "conto2", "conto3", "conto4", "conto5"
                 w(0) = 80 : a(0) = "l"
                 w(1) = 450 : a(1) = "l"
                 w(2) = 70 : a(2) = "c"
@@ -446,16 +446,16 @@ error_:
                 StampaItem(lv.SelectedItems(pointer), ev)
                 pointer = pointer + 1
                 righe = righe + 1
-                ' Once the row count passes RighePerPagina, the event asks for another page, and
+                ' Once the row count reaches RighePerPagina, the event asks for another page, and
                 ' printing picks up at pointer.
-                If righe > RighePerPagina Then ev.HasMorePages = True : Exit While
+                If righe >= RighePerPagina Then ev.HasMorePages = True : Exit While
             End While
         Else
             While pointer < lv.Items.Count
                 StampaItem(lv.Items(pointer), ev)
                 pointer = pointer + 1
                 righe = righe + 1
-                If righe > RighePerPagina Then ev.HasMorePages = True : Exit While
+                If righe >= RighePerPagina Then ev.HasMorePages = True : Exit While
             End While
         End If
 
@@ -691,7 +691,7 @@ error_:
 
     Private Sub EvidenziatoreToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles EvidenziatoreToolStripMenuItem.Click
         If updating Then Exit Sub
-        Dim id As Int16
+        Dim id As Integer
         id = lv.SelectedItems(0).Tag
         If id <> 0 Then
             ' Any colour other than normale becomes normale, and normale becomes evidenziatore.

@@ -23,7 +23,8 @@ Module Registro
 
         folder = hive.OpenSubKey(key, False)
 
-        Return folder.GetValueNames
+        EnumKey = folder.GetValueNames
+        folder.Close()
     End Function
 
     Sub CreateKey(ByVal Folder As String, ByVal Value As String)

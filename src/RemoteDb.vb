@@ -16,11 +16,6 @@ Class RemoteDB
     Private _timeout As Short                                         ' mai utilizzato
     Private _MaxRecords As String                                     ' massimo n. di record da recuperare numero o tutti
 
-    Private Shared cmp() As String                                 ' array per salvare temporaneamente il record
-    Private Shared fname() As String                               ' nome dei campi presi dal recordset
-
-    Private Shared _eof As Boolean
-
     Public WriteOnly Property User() As String
         Set(ByVal value As String)
 
@@ -91,7 +86,7 @@ Class RemoteDB
 
         frm = _ServerUrl
 
-        END_PARAM = "sql=" & sql & amp
+        END_PARAM = "sql=" & Replace(Replace(Replace(sql, "%", "%25"), "&", "%26"), "+", "%2B") & amp
         END_PARAM = END_PARAM & "f=" & CInt(_MaxFields) & amp
         END_PARAM = END_PARAM & "db=" & _DbName & amp
         END_PARAM = END_PARAM & "x=" & 1000000000000.0# * Rnd() & amp
@@ -107,7 +102,7 @@ Class RemoteDB
 
         'errore di connessione ( 'nessuna risposta dal server '           )
         If ris_pacchetto = "ERRORE" Then
-            MsgBox("Impossibile connettersi al server" & vbNewLine & Err.Description, MsgBoxStyle.Critical + MsgBoxStyle.OkOnly, "Scadenziario")
+            MsgBox("Impossibile connettersi al server" & vbNewLine & _Error_Renamed, MsgBoxStyle.Critical + MsgBoxStyle.OkOnly, "Scadenziario")
         End If
 
         ' errore è stato generato ( 'errore'                      )
@@ -123,11 +118,11 @@ Class RemoteDB
         rs = New RecordSet()
         rs.data = ris_pacchetto
         If ris_pacchetto = "eof" Then
-            _eof = True
+            rs._eof = True
             rs.eof = True
         Else
             rs.eof = False
-            _eof = False
+            rs._eof = False
         End If
         _MaxFields = 255
 
@@ -144,7 +139,12 @@ Class RemoteDB
         Private pos As Double
         Private record As System.Array
 
-        Public fields As New _fields
+        Public fields As New _fields(Me)
+
+        Friend cmp() As String                                 ' array per salvare temporaneamente il record
+        Friend fname() As String                               ' nome dei campi presi dal recordset
+
+        Public _eof As Boolean
 
         Public Structure valore
             Public value As String
@@ -196,7 +196,7 @@ Class RemoteDB
         Public Sub MoveNext()
             ' recupera il nome dei campi ( solo al primo record )
             If pos = 0 Then
-                RemoteDB.fname = Split(LCase(record(pos)), "~")
+                fname = Split(LCase(record(pos)), "~")
             End If
 
             ' aumenta il record
@@ -208,7 +208,7 @@ Class RemoteDB
                 Exit Sub
             End If
 
-            RemoteDB.cmp = Split(record(pos), "~")
+            cmp = Split(record(pos), "~")
 
         End Sub
 
@@ -220,6 +220,11 @@ Class RemoteDB
     End Class
 
     Public Class _fields
+        Private rs As RecordSet
+
+        Public Sub New(ByVal rs As RecordSet)
+            Me.rs = rs
+        End Sub
 
         Public Structure valore
             Public name As String
@@ -229,7 +234,7 @@ Class RemoteDB
             Get
 
                 Dim fl As New valore
-                fl.name = RemoteDB.fname(fieldID)
+                fl.name = rs.fname(fieldID)
 
                 Return fl
             End Get
@@ -237,9 +242,9 @@ Class RemoteDB
 
         Public ReadOnly Property count() As Integer
             Get
-                Dim ris As Integer = UBound(RemoteDB.cmp) + 1
+                Dim ris As Integer = 0
 
-                If _eof = True Then ris = 0
+                If rs._eof = False Then ris = UBound(rs.fname) + 1
 
                 Return ris
             End Get
@@ -261,7 +266,6 @@ Class RemoteDB
         Client.Headers.Add("Content-Type", "application/x-www-form-urlencoded")
 
         ' simboli da sostituire temporaneamente perche creano casini
-        QueryString = Replace(QueryString, "%", "%25")
         QueryString = Replace(QueryString, vbNewLine, "vbcrlf")
         QueryString = Replace(QueryString, " ", "%20")
 
@@ -274,6 +278,7 @@ Class RemoteDB
         Return result
 
 L0:
+        _Error_Renamed = Err.Description
         Return result
 
     End Function

@@ -32,6 +32,9 @@ Module ToolB
     Private Declare Function GetWindowDC Lib "user32" _
             (ByVal hwnd As Integer) As Integer
 
+    Private Declare Function ReleaseDC Lib "user32" _
+            (ByVal hwnd As Integer, ByVal hdc As Integer) As Integer
+
     Private Declare Function SendMessage Lib "user32" Alias "SendMessageA" (ByVal hwnd As Integer, ByVal wMsg As Integer, ByVal wParam As Short, ByVal lParam As Long) As Integer
     Private Declare Function FindWindowEx Lib "user32" Alias "FindWindowExA" _
 (ByVal hWnd1 As Integer, _
@@ -52,7 +55,9 @@ ByVal lpsz2 As String) As Integer
     'Setta il colore dela menu
     Public Sub Menu_inizializza(ByRef hwn As Integer, ByVal x As Integer, ByVal y As Integer)
         Dim bgcolor As Integer
-        bgcolor = GetPixel(GetWindowDC(0), x, y)
+        Dim hdc As Integer = GetWindowDC(0)
+        bgcolor = GetPixel(hdc, x, y)
+        ReleaseDC(0, hdc)
         SetMenuColour(hwn, bgcolor, False)
         SetSysMenuColour(hwn, bgcolor)
     End Sub
@@ -94,7 +99,7 @@ ByVal lpsz2 As String) As Integer
         cInfo.fMask = lFlags
         cInfo.hbrBack = CreateSolidBrush(dwRetColor)
         SetMenuInfo(hSysMenu, cInfo)
-        DrawMenuBar(hSysMenu)
+        DrawMenuBar(hwndfrm)
     End Function
 
     Private Function TranslateOLEtoRBG(ByVal dwOleColour As Integer) As _

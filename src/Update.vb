@@ -39,7 +39,7 @@ Module Update
             If MsgBox("Sono disponibili aggiornamenti di " & _nomeapp & ", installarli ora?", MsgBoxStyle.Question + MsgBoxStyle.YesNo, _nomeapp) = MsgBoxResult.No Then Exit Sub
             Dim upd As String = apppath & "updater.exe"
             Dim vInfo As ProcessStartInfo
-            vInfo = New ProcessStartInfo(upd, _server & " " & Replace("Scadenziario", " ", "_") & " 2.01 " & Replace(appReg, " ", "_"))
+            vInfo = New ProcessStartInfo(upd, _server & " " & Replace(_nomeapp, " ", "_") & " " & _versione & " " & Replace(appReg, " ", "_"))
             Dim vProcess As Process = Process.Start(vInfo)
         Else
             If _h = False Then MsgBox("Nessun aggiornamento disponibile", MsgBoxStyle.Information, _nomeapp)

@@ -10,6 +10,7 @@ typedef struct {
 int32_t GetMenu(int32_t hwnd) { return 0; }
 int32_t GetSystemMenu(int32_t hwnd, int32_t bRevert) { return 0; }
 int32_t GetWindowDC(int32_t hwnd) { return 0; }
+int32_t ReleaseDC(int32_t hwnd, int32_t hdc) { return 1; }
 int32_t DrawMenuBar(int32_t hwnd) { return 1; }
 int32_t SetMenuInfo(int32_t hmenu, MENUINFO *mi) { return mi != 0 && mi->cbSize == sizeof(MENUINFO); }
 /* il pennello porta il colore stesso */

@@ -6,8 +6,8 @@ Public Class ComandiTest
 
     Private Const Chiave As String = "HKCU\Software\FenriVel\Scadenziario\"
 
-    Private Shared Sub Movimento(ByVal data As Date, ByVal descrizione As String, ByVal entrata As Double)
-        Esegui(Sub() EseguiSql("insert into conto (data1, descrizione, entrata, uscita, attivo, colore) values (?, ?, ?, ?, ?, ?)", data.Date, descrizione, entrata, 0, True, "normale"))
+    Private Shared Sub Movimento(ByVal data As Date, ByVal descrizione As String, ByVal entrata As Double, Optional ByVal tabella As String = "conto")
+        Esegui(Sub() EseguiSql("insert into " & tabella & " (data1, descrizione, entrata, uscita, attivo, colore) values (?, ?, ?, ?, ?, ?)", data.Date, descrizione, entrata, 0, True, "normale"))
     End Sub
 
     <Fact>
@@ -92,13 +92,13 @@ Public Class ComandiTest
 
     <Fact>
     Public Sub StampaSuPdf()
-        Dim lv = Scheda("t1")
+        Dim lv = Scheda("t2")
         Dim f = Form
         Dim prima = ReadKey(Chiave & "settings\stampante", "")
         Dim cartella = IO.Path.Combine(Environment.GetEnvironmentVariable("HOME"), "PDF")
         Dim pdf = Function() If(IO.Directory.Exists(cartella), IO.Directory.GetFiles(cartella, "*.pdf").Length, 0)
-        Movimento(Now, "bolletta della luce", 1234.5)
-        Movimento(Now, "canone", 7)
+        Movimento(Now, "bolletta della luce", 1234.5, "conto2")
+        Movimento(Now, "canone", 7, "conto2")
         Aggiorna()
         CreateKey(Chiave & "settings\stampante", "PDF")
         Try
@@ -106,11 +106,20 @@ Public Class ComandiTest
             ' risposta No: non stampa
             Lancia(Sub() f.ToolStripButton4.PerformClick())
             Assert.StartsWith("Totale pagine: 1", Rispondi(DialogResult.No))
-            ' solo la riga selezionata
-            Esegui(Sub() lv.Items.Cast(Of ListViewItem).First(Function(i) i.SubItems(1).Text = "bolletta della luce ").Selected = True)
+            ' la stampante A4, quando nelle preferenze non ce n'e' una
+            CreateKey(Chiave & "A4", "PDF")
+            CreateKey(Chiave & "settings\stampante", "")
             Lancia(Sub() f.ToolStripButton4.PerformClick())
             Rispondi(DialogResult.Yes)
             Condizione(Function() pdf() = n + 1, 60)
+            DeleteKey(Chiave & "A4")
+            CreateKey(Chiave & "settings\stampante", "PDF")
+            ' solo la riga selezionata, con le colonne di un conto anche alla prima stampa
+            Esegui(Sub() Array.Clear(CType(Campo(f, "a"), String()), 0, 11))
+            Esegui(Sub() lv.Items.Cast(Of ListViewItem).First(Function(i) i.SubItems(1).Text = "bolletta della luce ").Selected = True)
+            Lancia(Sub() f.ToolStripButton4.PerformClick())
+            Rispondi(DialogResult.Yes)
+            Condizione(Function() pdf() = n + 2, 60)
             Dim file = IO.Directory.GetFiles(cartella, "*.pdf").OrderBy(Function(x) IO.File.GetLastWriteTime(x)).Last()
             Threading.Thread.Sleep(1000)
             Dim testo = Process.Start(New ProcessStartInfo("pdftotext", """" & file & """ -") With {.UseShellExecute = False, .RedirectStandardOutput = True}).StandardOutput.ReadToEnd()
@@ -119,6 +128,7 @@ Public Class ComandiTest
             Assert.Contains(FormatDateTime(Now.Date, DateFormat.ShortDate), testo)
             Assert.DoesNotContain("canone", testo)
         Finally
+            DeleteKey(Chiave & "A4")
             CreateKey(Chiave & "settings\stampante", prima)
         End Try
     End Sub

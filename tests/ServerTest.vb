@@ -111,13 +111,19 @@ Public Class ServerTest
         db.ServerUrl = "http://www.fenrivel.it/remotedb"
         db.DbName = "prova"
         db.Execute("create table clienti (id integer, nome text)")
-        db.Execute("insert into clienti values (1, 'Rossi')")
+        ' & e + nel testo della sql
+        Esegui(Sub() db.Execute("insert into clienti values (1, 'Rossi & Figli + C.')"))
         db.Execute("insert into clienti values (2, 'Niccolò')")
+        ' nessun record: i campi si contano
+        Assert.Equal(2, db.Execute("select id, nome from clienti where id = 9").fields.count)
         Dim rs = db.Execute("select id, nome from clienti order by id")
+        ' un secondo recordset aperto non cambia il primo
+        Dim altro = db.Execute("select nome from clienti where id = 2")
         Assert.False(rs.eof)
         Assert.Equal("nome", rs.fields(1).name)
-        Assert.Equal("Rossi", rs("nome").value)
+        Assert.Equal("Rossi & Figli + C.", rs("nome").value)
         Assert.Equal("1", rs("0").value)
+        Assert.Equal("Niccolò", altro("nome").value)
         rs.MoveNext()
         Assert.Equal("Niccolò", rs("NOME").value)
         rs.MoveNext()

@@ -67,8 +67,8 @@ Module Globale
     End Function
 
     Public Function EseguiSql(ByVal query As String, ByVal ParamArray valori() As Object) As Object
-        ' query vuota: esegue la sql globale; ^ sta per l'apice, gli apici gia' presenti sono del testo
-        ' scritto dall'utente e si raddoppiano
+        ' query vuota: esegue la sql globale; ^ sta per l'apice, gli apici gia' presenti si raddoppiano
+        ' (il testo scritto dall'utente passa come valore)
         If query = "" Then query = sql
         query = Replace(Replace(query, "'", "''"), "^", "'")
         Dim cn

@@ -648,8 +648,7 @@ error_:
 
     Private Sub ToolStripTextBox2_KeyDown(ByVal sender As System.Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles ToolStripTextBox2.KeyDown
 
-        ' Key code 13 is Enter.
-        If e.KeyCode = 13 Then refr = True
+        If e.KeyCode = Keys.Enter Then refr = True
 
 
     End Sub

@@ -4,7 +4,7 @@ Class RemoteDB
     Private _Pass As String                                           ' pass dell'utente modificabile dabase
     Private _ServerUrl As String                                      ' url del server remoto
     Private _DbName As String                                         ' nomi db modificabile dabase
-    Private _Error_Renamed As String                                  ' stringa di arrivo per l'errore  ( vuota se non ci sono errori )
+    Private _Error As String                                          ' stringa di arrivo per l'errore  ( vuota se non ci sono errori )
     Private _ErrorCode As Boolean                                     ' mai utilizzato ( sostituito da _Error )
     Private _MaxFields As Short                                       ' numero massimo di campi / record da tornare al client
     Private _LastAccess As String                                     ' mai utilizzato
@@ -102,7 +102,7 @@ Class RemoteDB
 
         'errore di connessione ( 'nessuna risposta dal server '           )
         If ris_pacchetto = "ERRORE" Then
-            MsgBox("Impossibile connettersi al server" & vbNewLine & _Error_Renamed, MsgBoxStyle.Critical + MsgBoxStyle.OkOnly, "Scadenziario")
+            MsgBox("Impossibile connettersi al server" & vbNewLine & _Error, MsgBoxStyle.Critical + MsgBoxStyle.OkOnly, "Scadenziario")
         End If
 
         ' errore è stato generato ( 'errore'                      )
@@ -278,7 +278,7 @@ Class RemoteDB
         Return result
 
 L0:
-        _Error_Renamed = Err.Description
+        _Error = Err.Description
         Return result
 
     End Function

@@ -70,7 +70,6 @@ Class RemoteDB
 
         Randomize()
 
-        Dim frm As String
         Dim amp As String = "&"
         Dim END_PARAM As String
 
@@ -84,10 +83,8 @@ Class RemoteDB
 
         Dim rs
 
-        frm = _ServerUrl
-
         END_PARAM = "sql=" & Replace(Replace(Replace(sql, "%", "%25"), "&", "%26"), "+", "%2B") & amp
-        END_PARAM = END_PARAM & "f=" & CInt(_MaxFields) & amp
+        END_PARAM = END_PARAM & "f=" & _MaxFields & amp
         END_PARAM = END_PARAM & "db=" & _DbName & amp
         END_PARAM = END_PARAM & "x=" & 1000000000000.0# * Rnd() & amp
 
@@ -98,7 +95,7 @@ Class RemoteDB
         ' numero massimo di records da restituire
         END_PARAM = END_PARAM & "r=" & _MaxRecords
 
-        ris_pacchetto = GetHttp(frm, END_PARAM)
+        ris_pacchetto = GetHttp(_ServerUrl, END_PARAM)
 
         'errore di connessione ( 'nessuna risposta dal server '           )
         If ris_pacchetto = "ERRORE" Then

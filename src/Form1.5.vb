@@ -420,7 +420,6 @@ error_:
         pag = pag + 1
         Dim altezzaTabella As Integer
         Dim f As Font
-        altezzaTabella = (ev.MarginBounds.Height - 10)
         f = New Font("Arial", 10, FontStyle.Bold)
         Dim p As New Pen(Color.Black, 1)
         altezzaTabella = 25
@@ -466,27 +465,25 @@ error_:
     End Sub
 
     Private Sub StampaItem(ByVal itm As ListViewItem, ByVal ev As System.Drawing.Printing.PrintPageEventArgs)
-        Dim i, altezzaTabella As Integer
+        Dim i, margineTesto As Integer
         ' righe is increased only after this call, so the first row sits at 30, below the 25-unit
         ' header.
         vpos = 30 + interlinea * righe
-        ' Here altezzaTabella is just the 5-unit text padding inside a cell.
-        altezzaTabella = 5
+        margineTesto = 5
         Dim p1 As New Pen(Color.DarkGray, 1)
         Dim testo As String
         Dim tpos As Integer
         tpos = 0
-        ev.Graphics.DrawString(itm.Text, font1, New SolidBrush(Color.Black), Margineleft + altezzaTabella, Marginetop + vpos)
-        tpos = 0
+        ev.Graphics.DrawString(itm.Text, font1, New SolidBrush(Color.Black), Margineleft + margineTesto, Marginetop + vpos)
         ev.Graphics.DrawLine(p1, Margineleft + tpos, Marginetop + vpos + 16 - interlinea, Margineleft + tpos, Marginetop + vpos + 16)
         For i = 1 To itm.SubItems.Count - 1
             testo = itm.SubItems(i).Text
             ' tpos is the sum of w(0) to w(i-1), which is the left edge of column i.
             tpos = tpos + w(i - 1)
-            If a(i) = "l" Then ev.Graphics.DrawString(testo, font1, New SolidBrush(itm.SubItems(i).ForeColor), Margineleft + tpos + altezzaTabella, Marginetop + vpos)
+            If a(i) = "l" Then ev.Graphics.DrawString(testo, font1, New SolidBrush(itm.SubItems(i).ForeColor), Margineleft + tpos + margineTesto, Marginetop + vpos)
             If a(i) = "c" Then ev.Graphics.DrawString(testo, font1, New SolidBrush(itm.SubItems(i).ForeColor), Margineleft + tpos + (w(i) / 2) - ev.Graphics.MeasureString(testo, font1).Width / 2, Marginetop + vpos)
             ' Right-aligned text ends 5 units short of the column's right edge.
-            If a(i) = "r" Then ev.Graphics.DrawString(testo, font1, New SolidBrush(itm.SubItems(i).ForeColor), Margineleft + tpos + w(i) - ev.Graphics.MeasureString(testo, font1).Width - altezzaTabella, Marginetop + vpos)
+            If a(i) = "r" Then ev.Graphics.DrawString(testo, font1, New SolidBrush(itm.SubItems(i).ForeColor), Margineleft + tpos + w(i) - ev.Graphics.MeasureString(testo, font1).Width - margineTesto, Marginetop + vpos)
             ev.Graphics.DrawLine(p1, Margineleft + tpos, Marginetop + vpos + 16 - interlinea, Margineleft + tpos, Marginetop + vpos + 16)
         Next
         ' After the loop, i equals SubItems.Count, so this adds the width of the last column to

@@ -371,46 +371,46 @@ error_:
     End Sub
 
     ''' <summary>
-    ''' w holds the column widths in print units. a holds the alignment: l, c or r, or h for a
-    ''' hidden column whose header is not drawn. A table not listed here keeps whatever w and a held
-    ''' before.
+    ''' larghezza holds the column widths in print units. allineamento holds the alignment: l, c or r,
+    ''' or h for a hidden column whose header is not drawn. A table not listed here keeps whatever
+    ''' larghezza and allineamento held before.
     ''' </summary>
     Private Sub ImpostaStampa()
         Select Case LCase(tabella)
             Case "conto", "conto2", "conto3", "conto4", "conto5"
-                w(0) = 80 : a(0) = "l"
-                w(1) = 450 : a(1) = "l"
-                w(2) = 70 : a(2) = "c"
-                w(3) = 70 : a(3) = "r"
-                w(4) = 70 : a(4) = "r"
+                larghezza(0) = 80 : allineamento(0) = "l"
+                larghezza(1) = 450 : allineamento(1) = "l"
+                larghezza(2) = 70 : allineamento(2) = "c"
+                larghezza(3) = 70 : allineamento(3) = "r"
+                larghezza(4) = 70 : allineamento(4) = "r"
             Case "cassa"
-                w(0) = 80 : a(0) = "l"
-                w(1) = 450 : a(1) = "l"
-                w(2) = 70 : a(2) = "c"
-                w(3) = 70 : a(3) = "r"
-                w(4) = 70 : a(4) = "r"
+                larghezza(0) = 80 : allineamento(0) = "l"
+                larghezza(1) = 450 : allineamento(1) = "l"
+                larghezza(2) = 70 : allineamento(2) = "c"
+                larghezza(3) = 70 : allineamento(3) = "r"
+                larghezza(4) = 70 : allineamento(4) = "r"
             Case "ordiniclienti"
-                w(0) = 80 : a(0) = "l"
-                w(1) = 70 : a(1) = "l"
-                w(2) = 520 : a(2) = "l"
-                w(3) = 70 : a(3) = "r"
+                larghezza(0) = 80 : allineamento(0) = "l"
+                larghezza(1) = 70 : allineamento(1) = "l"
+                larghezza(2) = 520 : allineamento(2) = "l"
+                larghezza(3) = 70 : allineamento(3) = "r"
             Case "ordinifornitori"
-                w(0) = 80 : a(0) = "l"
-                w(1) = 70 : a(1) = "l"
-                w(2) = 520 : a(2) = "l"
-                w(3) = 70 : a(3) = "r"
+                larghezza(0) = 80 : allineamento(0) = "l"
+                larghezza(1) = 70 : allineamento(1) = "l"
+                larghezza(2) = 520 : allineamento(2) = "l"
+                larghezza(3) = 70 : allineamento(3) = "r"
             Case "memo"
-                w(0) = 80 : a(0) = "l"
-                w(1) = 660 : a(1) = "l"
+                larghezza(0) = 80 : allineamento(0) = "l"
+                larghezza(1) = 660 : allineamento(1) = "l"
             Case "rubrica"
-                w(0) = 170 : a(0) = "l"
-                w(1) = 360 : a(1) = "l"
-                w(2) = 70 : a(2) = "l"
-                w(3) = 70 : a(3) = "l"
-                w(4) = 70 : a(4) = "l"
-                w(5) = 0 : a(5) = "h"
-                w(6) = 0 : a(6) = "h"
-                w(7) = 0 : a(7) = "h"
+                larghezza(0) = 170 : allineamento(0) = "l"
+                larghezza(1) = 360 : allineamento(1) = "l"
+                larghezza(2) = 70 : allineamento(2) = "l"
+                larghezza(3) = 70 : allineamento(3) = "l"
+                larghezza(4) = 70 : allineamento(4) = "l"
+                larghezza(5) = 0 : allineamento(5) = "h"
+                larghezza(6) = 0 : allineamento(6) = "h"
+                larghezza(7) = 0 : allineamento(7) = "h"
         End Select
     End Sub
 
@@ -425,12 +425,12 @@ error_:
         altezzaTabella = 25
         'intestazione
         b = 0
-        ' Each header cell gets a line on its left edge and its title centred in width w(i). b
+        ' Each header cell gets a line on its left edge and its title centred in width larghezza(i). b
         ' ends as the total table width.
         For i = 0 To lv.Columns.Count - 1
             ev.Graphics.DrawLine(p, Margineleft + b, Marginetop, Margineleft + b, Marginetop + altezzaTabella)
-            If a(i) <> "h" Then ev.Graphics.DrawString(lv.Columns(i).Text, f, New SolidBrush(Color.Black), Margineleft + b + (w(i) / 2) - ev.Graphics.MeasureString(lv.Columns(i).Text, f).Width / 2, Marginetop + (altezzaTabella / 2) - ev.Graphics.MeasureString(lv.Columns(i).Text, f).Height / 2)
-            b = b + w(i)
+            If allineamento(i) <> "h" Then ev.Graphics.DrawString(lv.Columns(i).Text, f, New SolidBrush(Color.Black), Margineleft + b + (larghezza(i) / 2) - ev.Graphics.MeasureString(lv.Columns(i).Text, f).Width / 2, Marginetop + (altezzaTabella / 2) - ev.Graphics.MeasureString(lv.Columns(i).Text, f).Height / 2)
+            b = b + larghezza(i)
         Next
         ev.Graphics.DrawLine(p, Margineleft, Marginetop, Margineleft + b, Marginetop)
         ev.Graphics.DrawLine(p, Margineleft, Marginetop + altezzaTabella, Margineleft + b, Marginetop + altezzaTabella)
@@ -478,17 +478,17 @@ error_:
         ev.Graphics.DrawLine(p1, Margineleft + tpos, Marginetop + vpos + 16 - interlinea, Margineleft + tpos, Marginetop + vpos + 16)
         For i = 1 To itm.SubItems.Count - 1
             testo = itm.SubItems(i).Text
-            ' tpos is the sum of w(0) to w(i-1), which is the left edge of column i.
-            tpos = tpos + w(i - 1)
-            If a(i) = "l" Then ev.Graphics.DrawString(testo, font1, New SolidBrush(itm.SubItems(i).ForeColor), Margineleft + tpos + margineTesto, Marginetop + vpos)
-            If a(i) = "c" Then ev.Graphics.DrawString(testo, font1, New SolidBrush(itm.SubItems(i).ForeColor), Margineleft + tpos + (w(i) / 2) - ev.Graphics.MeasureString(testo, font1).Width / 2, Marginetop + vpos)
+            ' tpos is the sum of larghezza(0) to larghezza(i-1), which is the left edge of column i.
+            tpos = tpos + larghezza(i - 1)
+            If allineamento(i) = "l" Then ev.Graphics.DrawString(testo, font1, New SolidBrush(itm.SubItems(i).ForeColor), Margineleft + tpos + margineTesto, Marginetop + vpos)
+            If allineamento(i) = "c" Then ev.Graphics.DrawString(testo, font1, New SolidBrush(itm.SubItems(i).ForeColor), Margineleft + tpos + (larghezza(i) / 2) - ev.Graphics.MeasureString(testo, font1).Width / 2, Marginetop + vpos)
             ' Right-aligned text ends 5 units short of the column's right edge.
-            If a(i) = "r" Then ev.Graphics.DrawString(testo, font1, New SolidBrush(itm.SubItems(i).ForeColor), Margineleft + tpos + w(i) - ev.Graphics.MeasureString(testo, font1).Width - margineTesto, Marginetop + vpos)
+            If allineamento(i) = "r" Then ev.Graphics.DrawString(testo, font1, New SolidBrush(itm.SubItems(i).ForeColor), Margineleft + tpos + larghezza(i) - ev.Graphics.MeasureString(testo, font1).Width - margineTesto, Marginetop + vpos)
             ev.Graphics.DrawLine(p1, Margineleft + tpos, Marginetop + vpos + 16 - interlinea, Margineleft + tpos, Marginetop + vpos + 16)
         Next
         ' After the loop, i equals SubItems.Count, so this adds the width of the last column to
         ' reach the table's right edge.
-        tpos = tpos + w(i - 1)
+        tpos = tpos + larghezza(i - 1)
         ev.Graphics.DrawLine(p1, Margineleft + tpos, Marginetop + vpos + 16 - interlinea, Margineleft + tpos, Marginetop + vpos + 16)
         ev.Graphics.DrawLine(p1, Margineleft, Marginetop + vpos + 16, Margineleft + tpos, Marginetop + vpos + 16)
     End Sub

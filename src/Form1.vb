@@ -11,11 +11,11 @@ Partial Public Class Form1
     ''' In VB the number is the upper index, not the length, so this array holds 11 elements,
     ''' indices 0 through 10.
     ''' </summary>
-    Private w(10) As Integer
+    Private larghezza(10) As Integer
     ''' <summary>
-    ''' Same bound as w: 11 elements, indices 0 through 10.
+    ''' Same bound as larghezza: 11 elements, indices 0 through 10.
     ''' </summary>
-    Private a(10) As String
+    Private allineamento(10) As String
     Private Marginetop As Integer = 80
     Private interlinea As Integer = 20
     Private pag As Integer = 0

@@ -115,7 +115,7 @@ Public Class ComandiTest
             DeleteKey(Chiave & "A4")
             CreateKey(Chiave & "settings\stampante", "PDF")
             ' solo la riga selezionata, con le colonne di un conto anche alla prima stampa
-            Esegui(Sub() Array.Clear(CType(Campo(f, "a"), String()), 0, 11))
+            Esegui(Sub() Array.Clear(CType(Campo(f, "allineamento"), String()), 0, 11))
             Esegui(Sub() lv.Items.Cast(Of ListViewItem).First(Function(i) i.SubItems(1).Text = "bolletta della luce ").Selected = True)
             Lancia(Sub() f.ToolStripButton4.PerformClick())
             Rispondi(DialogResult.Yes)

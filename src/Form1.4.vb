@@ -185,52 +185,52 @@ Partial Public Class Form1
     End If
   End Sub
 
-  Private lv1pos As Short
+  Private lvpos As Short
 
   Private Sub lv1_DoubleClick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles lv1.DoubleClick
-    If lv1pos < 17 Then
+    If lvpos < 17 Then
       Exit Sub
     End If
     Modifica()
   End Sub
 
   Private Sub lv2_DoubleClick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles lv2.DoubleClick
-    If lv1pos < 17 Then
+    If lvpos < 17 Then
       Exit Sub
     End If
     Modifica()
   End Sub
 
   Private Sub lv3_DoubleClick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles lv3.DoubleClick
-    If lv1pos < 17 Then
+    If lvpos < 17 Then
       Exit Sub
     End If
     Modifica()
   End Sub
 
   Private Sub lv4_DoubleClick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles lv4.DoubleClick
-    If lv1pos < 17 Then
+    If lvpos < 17 Then
       Exit Sub
     End If
     Modifica()
   End Sub
 
   Private Sub lv5_DoubleClick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles lv5.DoubleClick
-    If lv1pos < 17 Then
+    If lvpos < 17 Then
       Exit Sub
     End If
     Modifica()
   End Sub
 
   Private Sub lv6_DoubleClick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles lv6.DoubleClick
-    If lv1pos < 17 Then
+    If lvpos < 17 Then
       Exit Sub
     End If
     Modifica()
   End Sub
 
   Private Sub lv7_DoubleClick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles lv7.DoubleClick
-    If lv1pos < 17 Then
+    If lvpos < 17 Then
       Exit Sub
     End If
     lv.SelectedItems(0).Checked = True
@@ -238,14 +238,14 @@ Partial Public Class Form1
   End Sub
 
   Private Sub lv8_DoubleClick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles lv8.DoubleClick
-    If lv1pos < 17 Then
+    If lvpos < 17 Then
       Exit Sub
     End If
     Modifica()
   End Sub
 
   Private Sub lv9_DoubleClick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles lv9.DoubleClick
-    If lv1pos < 17 Then
+    If lvpos < 17 Then
       Exit Sub
     End If
     Modifica()
@@ -256,7 +256,7 @@ Partial Public Class Form1
   End Sub
 
   Private Sub lv1_ItemCheck(ByVal sender As Object, ByVal e As System.Windows.Forms.ItemCheckEventArgs) Handles lv1.ItemCheck
-    If lv1pos > 17 Then
+    If lvpos > 17 Then
       Exit Sub
     End If
     If updating Then
@@ -272,7 +272,7 @@ Partial Public Class Form1
   End Sub
 
   Private Sub lv2_ItemCheck(ByVal sender As Object, ByVal e As System.Windows.Forms.ItemCheckEventArgs) Handles lv2.ItemCheck
-    If lv1pos > 17 Then
+    If lvpos > 17 Then
       Exit Sub
     End If
     If updating Then
@@ -288,7 +288,7 @@ Partial Public Class Form1
   End Sub
 
   Private Sub lv3_ItemCheck(ByVal sender As Object, ByVal e As System.Windows.Forms.ItemCheckEventArgs) Handles lv3.ItemCheck
-    If lv1pos > 17 Then
+    If lvpos > 17 Then
       Exit Sub
     End If
     If updating Then
@@ -304,7 +304,7 @@ Partial Public Class Form1
   End Sub
 
   Private Sub lv4_ItemCheck(ByVal sender As Object, ByVal e As System.Windows.Forms.ItemCheckEventArgs) Handles lv4.ItemCheck
-    If lv1pos > 17 Then
+    If lvpos > 17 Then
       Exit Sub
     End If
     If updating Then
@@ -320,7 +320,7 @@ Partial Public Class Form1
   End Sub
 
   Private Sub lv5_ItemCheck(ByVal sender As Object, ByVal e As System.Windows.Forms.ItemCheckEventArgs) Handles lv5.ItemCheck
-    If lv1pos > 17 Then
+    If lvpos > 17 Then
       Exit Sub
     End If
     If updating Then
@@ -336,7 +336,7 @@ Partial Public Class Form1
   End Sub
 
   Private Sub lv6_ItemCheck(ByVal sender As Object, ByVal e As System.Windows.Forms.ItemCheckEventArgs) Handles lv6.ItemCheck
-    If lv1pos > 17 Then
+    If lvpos > 17 Then
       Exit Sub
     End If
     If updating Then
@@ -352,7 +352,7 @@ Partial Public Class Form1
   End Sub
 
   Private Sub lv7_ItemCheck(ByVal sender As Object, ByVal e As System.Windows.Forms.ItemCheckEventArgs) Handles lv7.ItemCheck
-    If lv1pos > 17 Then
+    If lvpos > 17 Then
       Exit Sub
     End If
     If updating Then

@@ -9,7 +9,7 @@ Partial Public Class Form1
     ''' MouseMove handlers) writes to the database. Clicks further right are ignored.
     ''' </summary>
     Private Sub lv8_ItemCheck(ByVal sender As Object, ByVal e As System.Windows.Forms.ItemCheckEventArgs) Handles lv8.ItemCheck
-        If lv1pos > 17 Then Exit Sub
+        If lvpos > 17 Then Exit Sub
         ' Check changes made while updating is set are not written back.
         If updating Then Exit Sub
         Dim id As Integer
@@ -31,7 +31,7 @@ Partial Public Class Form1
     ''' Same rule as lv8, applied to the attivo column of the memo list.
     ''' </summary>
     Private Sub lv9_ItemCheck(ByVal sender As Object, ByVal e As System.Windows.Forms.ItemCheckEventArgs) Handles lv9.ItemCheck
-        If lv1pos > 17 Then Exit Sub
+        If lvpos > 17 Then Exit Sub
         If updating Then Exit Sub
         Dim id As Integer
         Dim val As Boolean
@@ -45,43 +45,43 @@ Partial Public Class Form1
 
 
     ''' <summary>
-    ''' All the lists share lv1pos, so the ItemCheck test uses the last X seen over whichever list
+    ''' All the lists share lvpos, so the ItemCheck test uses the last X seen over whichever list
     ''' the mouse is on.
     ''' </summary>
     Private Sub lv1_MouseMove(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles lv1.MouseMove
-        lv1pos = e.X
+        lvpos = e.X
     End Sub
 
     Private Sub lv2_MouseMove(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles lv2.MouseMove
-        lv1pos = e.X
+        lvpos = e.X
     End Sub
 
     Private Sub lv3_MouseMove(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles lv3.MouseMove
-        lv1pos = e.X
+        lvpos = e.X
     End Sub
 
     Private Sub lv4_MouseMove(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles lv4.MouseMove
-        lv1pos = e.X
+        lvpos = e.X
     End Sub
 
     Private Sub lv5_MouseMove(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles lv5.MouseMove
-        lv1pos = e.X
+        lvpos = e.X
     End Sub
 
     Private Sub lv6_MouseMove(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles lv6.MouseMove
-        lv1pos = e.X
+        lvpos = e.X
     End Sub
 
     Private Sub lv7_MouseMove(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles lv7.MouseMove
-        lv1pos = e.X
+        lvpos = e.X
     End Sub
 
     Private Sub lv8_MouseMove(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles lv8.MouseMove
-        lv1pos = e.X
+        lvpos = e.X
     End Sub
 
     Private Sub lv9_MouseMove(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles lv9.MouseMove
-        lv1pos = e.X
+        lvpos = e.X
     End Sub
 
     ''' <summary>

@@ -161,7 +161,6 @@ Partial Public Class Form1
   End Sub
 
   Private Sub AttivaCampiRicercaMese()
-    Dim u As Boolean = True
     If RadioButton1.Checked Then
       meseA = mese
       annoA = anno
@@ -172,9 +171,9 @@ Partial Public Class Form1
     If RadioButton2.Checked Then
       meseA = mese2
       annoA = anno2
-      Button5.Enabled = u And Button3.Visible
-      Button6.Enabled = u And Button3.Visible
-      TextBox4.Enabled = u And Button3.Visible
+      Button5.Enabled = Button3.Visible
+      Button6.Enabled = Button3.Visible
+      TextBox4.Enabled = Button3.Visible
     End If
     If RadioButton3.Checked Then
       meseA = 12

@@ -292,14 +292,9 @@ Partial Public Class Form1
 
     Private Function StartDateCalc() As Double
         Dim dtmp As Date
-        Dim mes As Integer
-
-        mes = mese
-        Dim ann As Int16
-        ann = anno
         ' CDate parses with the current culture, so this string reads as the 1st of the month only
         ' where the day comes first.
-        dtmp = CDate("01/" & mes & "/" & ann)
+        dtmp = CDate("01/" & mese & "/" & anno)
         Return dtmp.ToOADate
     End Function
 

@@ -36,7 +36,6 @@ Partial Public Class Form1
         End If
         lv.Items.Clear()
 
-        mostraoggi = False
         mostraoggi = CBool(ReadKey("HKCU\Software\FenriVel\Scadenziario\mostraoggi", "True"))
 
         Do While rs.EOF = False

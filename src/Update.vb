@@ -19,8 +19,7 @@ Module Update
         _status = status
         _h = h
 
-        Dim d As New System.Threading.ThreadStart(AddressOf check)
-        Dim tc As New System.Threading.Thread(d)
+        Dim tc As New System.Threading.Thread(AddressOf check)
         tc.Start()
     End Sub
     Private Sub check()
@@ -34,13 +33,11 @@ Module Update
             If a <> "" Then MsgBox(a, MsgBoxStyle.Information, "Scadenziario")
             Exit Sub
         End If
-        On Error GoTo ex
         If linea(0) = "UPDATE AVAILABLE" Then
             If MsgBox("Sono disponibili aggiornamenti di " & _nomeapp & ", installarli ora?", MsgBoxStyle.Question + MsgBoxStyle.YesNo, _nomeapp) = MsgBoxResult.No Then Exit Sub
             Dim upd As String = apppath & "updater.exe"
-            Dim vInfo As ProcessStartInfo
-            vInfo = New ProcessStartInfo(upd, _server & " " & Replace(_nomeapp, " ", "_") & " " & _versione & " " & Replace(appReg, " ", "_"))
-            Dim vProcess As Process = Process.Start(vInfo)
+            Dim vInfo As New ProcessStartInfo(upd, _server & " " & Replace(_nomeapp, " ", "_") & " " & _versione & " " & Replace(appReg, " ", "_"))
+            Process.Start(vInfo)
         Else
             If _h = False Then MsgBox("Nessun aggiornamento disponibile", MsgBoxStyle.Information, _nomeapp)
         End If

@@ -116,7 +116,7 @@ Partial Public Class Form1
 
     Private Sub Aggiornaordini()
         Dim colore As System.Drawing.Color
-        Dim rubrica As String
+        Dim ricerca As String
         Dim cercato As String
         Dim data As Date
         Dim oggi As Date
@@ -128,10 +128,10 @@ Partial Public Class Form1
         updating = True
 
         sql = "select * from " & tabella & " where data>=" & StartDateCalc() & " and data<=" & EndDateCalc() & " order by data"
-        rubrica = " and (ragionesociale like ? or descbreve like ? or testo like ?)"
+        ricerca = " and (ragionesociale like ? or descbreve like ? or testo like ?)"
         cercato = "%" & ToolStripTextBox2.Text & "%"
         If Trim(ToolStripTextBox2.Text) <> "" Then
-            sql = Replace(sql, "order", rubrica & " order")
+            sql = Replace(sql, "order", ricerca & " order")
             rs = EseguiSql("", cercato, cercato, cercato)
         Else
             rs = EseguiSql("")
@@ -165,7 +165,7 @@ Partial Public Class Form1
 
     Private Sub AggiornaMemo()
         Dim colore As System.Drawing.Color
-        Dim testo As String
+        Dim ricerca As String
         Dim data As Date
         Dim oggi As Date
         Dim oadata, oaoggi As Double
@@ -176,9 +176,9 @@ Partial Public Class Form1
         updating = True
 
         sql = "select * from " & tabella & " where data>=" & StartDateCalc() & " and data<=" & EndDateCalc() & " order by data"
-        testo = " and testo like ?"
+        ricerca = " and testo like ?"
         If Trim(ToolStripTextBox2.Text) <> "" Then
-            sql = Replace(sql, "order", testo & " order")
+            sql = Replace(sql, "order", ricerca & " order")
             rs = EseguiSql("", "%" & ToolStripTextBox2.Text & "%")
         Else
             rs = EseguiSql("")

@@ -21,7 +21,7 @@ Partial Public Class Form1
     updating = True
     sql = "select * from " + tabella + " order by nome"
     Dim c As Color
-    Dim sb = " where (nome like ?" _
+    Dim ricerca = " where (nome like ?" _
             & " or indirizzo like ?" _
             & " or tel like ?" _
             & " or fax like ?" _
@@ -32,7 +32,7 @@ Partial Public Class Form1
             & ")"
     Dim cercato = "%" & ToolStripTextBox2.Text & "%"
     If Trim(ToolStripTextBox2.Text) <> "" Then
-      sql = Replace(sql, "order", sb & " order")
+      sql = Replace(sql, "order", ricerca & " order")
       rs = EseguiSql("", cercato, cercato, cercato, cercato, cercato, cercato, cercato, cercato)
     Else
       rs = EseguiSql("")

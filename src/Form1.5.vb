@@ -89,9 +89,7 @@ Partial Public Class Form1
     ''' listed leaves the previous pair in place.
     ''' </summary>
     Private Sub TabControl1_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles TabControl1.SelectedIndexChanged
-        Dim seltab As String
-        seltab = TabControl1.SelectedTab.Name
-        Select Case seltab
+        Select Case TabControl1.SelectedTab.Name
             Case "t1"
                 tabella = "conto"
                 lv = lv1
@@ -211,9 +209,7 @@ Partial Public Class Form1
     Private Sub Timer2_Tick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Timer2.Tick
         ' The warnings are on unless the setting is exactly False. A missing key counts as True.
         If ReadKey("HKCU\Software\FenriVel\Scadenziario\settings\attiva-scadenze", "True") = "False" Then Exit Sub
-        Dim query As String
-        query = "select * from memo where attivo=true"
-        rs = EseguiSql(query)
+        rs = EseguiSql("select * from memo where attivo=true")
         While Not rs.eof
             Dim data As Date
             data = rs("data").Value

@@ -235,13 +235,13 @@ Partial Public Class Form1
         Timer2.Interval = 600000
     End Sub
 
-    Private Sub aggiornamese(ByVal tab As Integer)
+    Private Sub aggiornamese(ByVal casella As Integer)
         Dim anno As Int16
         Dim mese As Integer
         Dim txt As TextBox
-        ' Tab 1 is the start month in TextBox2. Any other value is the end month in TextBox4. A
+        ' Casella 1 is the start month in TextBox2. Any other value is the end month in TextBox4. A
         ' month outside 1 to 12 leaves the text unchanged.
-        If tab = 1 Then
+        If casella = 1 Then
             txt = TextBox2
             mese = Me.mese
             anno = Me.anno
